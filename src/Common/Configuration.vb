@@ -21,9 +21,9 @@ Public Module Configuration
             ' access to HKLM. Without it, the open throws instead of returning Nothing.
             oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN", True)
 
-            ' The default is written only when the whole key is missing. Once any property has
-            ' created the key, a value never set reads back as Nothing, which converts to an empty
-            ' string, 0 or False.
+            ' The default is written only when the whole key is missing. A value never set reads
+            ' back as Nothing, which converts to an empty string, 0 or False; the getters whose
+            ' default differs from that write it when their own value is missing.
             If IsNothing(oProductKey) Then
                 oProductKey = LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
                 oProductKey.SetValue("archiveCurrent", String.Empty)
@@ -70,10 +70,8 @@ Public Module Configuration
             Dim oProductKey As RegistryKey
             oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN", True)
 
-            If IsNothing(oProductKey) Then
-                oProductKey = LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
-                ' This True applies only on a fresh key. If the key already exists without this
-                ' value, the getter returns False.
+            If IsNothing(oProductKey) Then oProductKey = LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
+            If IsNothing(oProductKey.GetValue("autoLogin")) Then
                 oProductKey.SetValue("autoLogin", True)
             End If
 
@@ -97,8 +95,8 @@ Public Module Configuration
             Dim oProductKey As RegistryKey
             oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN", True)
 
-            If IsNothing(oProductKey) Then
-                oProductKey = LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
+            If IsNothing(oProductKey) Then oProductKey = LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
+            If IsNothing(oProductKey.GetValue("autoIdUserLogin")) Then
                 'Código do usuário admin
                 oProductKey.SetValue("autoIdUserLogin", "1")
             End If
@@ -120,8 +118,8 @@ Public Module Configuration
             Dim oProductKey As RegistryKey
             oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN", True)
 
-            If IsNothing(oProductKey) Then
-                oProductKey = LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
+            If IsNothing(oProductKey) Then oProductKey = LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
+            If IsNothing(oProductKey.GetValue("autoPwdLogin")) Then
                 oProductKey.SetValue("autoPwdLogin", "admin")
             End If
 
@@ -145,8 +143,8 @@ Public Module Configuration
             Dim oProductKey As RegistryKey
             oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN", True)
 
-            If IsNothing(oProductKey) Then
-                oProductKey = LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
+            If IsNothing(oProductKey) Then oProductKey = LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
+            If IsNothing(oProductKey.GetValue("BackupPath")) Then
                 ' The default is computed once from SettingArchive.ServerPath and then kept. For
                 ' example, "C:\Data" gives "C:\Data\Backup", and a later change to ServerPath does
                 ' not move it.
@@ -289,9 +287,9 @@ Public Module Configuration
             Dim oProductKey As RegistryKey
             oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN", True)
 
-            If IsNothing(oProductKey) Then
-                oProductKey = LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
-                ' The default 100 is written only when the key itself is created.
+            If IsNothing(oProductKey) Then oProductKey = LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
+            If IsNothing(oProductKey.GetValue("MenuAssistantVolume")) Then
+                ' The default 100 is written when the value is missing.
                 oProductKey.SetValue("MenuAssistantVolume", 100)
             End If
 

@@ -43,7 +43,7 @@ Public Class frmMenuCompact
             Me.MenuAssistant = Common.Configuration.MenuAssistant
             Me.MenuAssistantLog = Common.Configuration.MenuAssistantLog
             Me.MenuAssistantVoice = Common.Configuration.MenuAssistantVoice
-            Me.MenuAssistantVoice = Common.Configuration.MenuAssistantVolume
+            Me.MenuAssistantVolume = Common.Configuration.MenuAssistantVolume
 
             InitControl()
 
@@ -352,7 +352,7 @@ Public Class frmMenuCompact
             ' later menu clicks use whichever instance was set last.
             DataPLAN_Rules.Setup.Common.Library = New DataPLAN_Rules.Library(IO.Path.Combine(DataPLAN_Rules.Setup.Common.DataPLAN_DirectoryPath, "Library"), GetType(ILibrary).ToString)
 
-            Dim item As ListViewItem
+            Dim item As DataPLAN_SDK.Common.ListViewItem
             For Each loadedLibrary As LibraryInfo In DataPLAN_Rules.Setup.Common.Library.LoadedLibrarys
                 ' aggiungo il menu presente nelle DLL che ho caricato in precedenza
                 Dim mng As ILibrary = loadedLibrary.CreateInstance()

@@ -12,7 +12,7 @@ Public Class frmSecurityUser
         Call Grid_Fill()
 
         'Visibilita bottoni
-        Dim vRet As Boolean = Common.CheckPermission(Common.Entity_Security, Common.PermitionType.Modifica)
+        Dim vRet As Boolean = DataPLAN_SDK.Rules.Security.Common.CheckPermission(DataPLAN_SDK.Rules.Security.Common.Entity_Security, DataPLAN_SDK.Rules.Security.Common.PermitionType.Modifica)
         ' Hiding these also disables F2, F3 and Delete through the Available checks.
         btnNew.Visible = vRet
         btnModify.Visible = vRet

@@ -15,7 +15,7 @@ Public Class frmFeature
         Call Grid_Fill()
 
         ' Security / Security check
-        Dim NPX As Boolean = Security.Common.CheckPermission(Security.Common.Entity_Options, Security.Common.PermitionType.Write)
+        Dim NPX As Boolean = DataPLAN_SDK.Rules.Security.Common.CheckPermission(DataPLAN_SDK.Rules.Security.Common.Entity_Options, DataPLAN_SDK.Rules.Security.Common.PermitionType.Write)
         ' Without write permission on options, new, edit and delete stay disabled. Grid_Fill
         ' re-enables only the toolstrip, not these buttons, so the permission holds after a
         ' refresh.

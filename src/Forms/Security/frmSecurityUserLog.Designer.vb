@@ -1,8 +1,8 @@
 Imports DataPLAN
-Namespace Global.WelleVel
+Namespace Forms.Security
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmSecurityUserLog
-    Inherits WelleVel_SDK.Forms.frmBase
+    Inherits DataPLAN_SDK.Forms.frmBase
 
     'Form esegue l'override del metodo Dispose per pulire l'elenco dei componenti.
     <System.Diagnostics.DebuggerNonUserCode()> _
@@ -42,7 +42,7 @@ Partial Class frmSecurityUserLog
         Me.cmbDateTo = New System.Windows.Forms.DateTimePicker
         Me.Label2 = New System.Windows.Forms.Label
         Me.cmbDateFrom = New System.Windows.Forms.DateTimePicker
-        Me.tsMain = New WelleVel_SDK.Controls.ToolStrip
+        Me.tsMain = New DataPLAN_SDK.Controls.ToolStrip
         Me.btnList = New System.Windows.Forms.ToolStripButton
         CType(Me.DGW, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.BindingSource, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -121,7 +121,7 @@ Partial Class frmSecurityUserLog
         'BindingSource
         '
         Me.BindingSource.DataMember = "Security_UserLog"
-        Me.BindingSource.DataSource = GetType(WelleVel_SDK.Data.Security)
+        Me.BindingSource.DataSource = GetType(DataPLAN_SDK.Data.Security)
         '
         'Label1
         '

@@ -1,5 +1,5 @@
 Imports DataPLAN
-Namespace Global.WelleVel
+Namespace Forms.Security
 Public Class frmSecurityUserLog
 
 #Region " New "
@@ -48,8 +48,8 @@ Public Class frmSecurityUserLog
                 Throw New Exception("Impossibile continuare, data finale minore della data iniziale.")
             End If
 
-            Dim DT As WelleVel_SDK.Data.Security.Security_UserLogDataTable
-            DT = WelleVel_SDK.Rules.Security.Security_UserLog.GetListByIdUser(CLng(cmbSecurityUser.SelectedValue), cmbDateFrom.Value, cmbDateTo.Value, Nothing)
+            Dim DT As DataPLAN_SDK.Data.Security.Security_UserLogDataTable
+            DT = DataPLAN_SDK.Rules.Security.Security_UserLog.GetListByIdUser(CLng(cmbSecurityUser.SelectedValue), cmbDateFrom.Value, cmbDateTo.Value, Nothing)
             DGW.DataSource = DT
 
             If DGW.RowCount > 0 Then DGW.Rows(0).Selected = True
@@ -72,8 +72,8 @@ Public Class frmSecurityUserLog
     Private Sub cmbSecurityUser_Fill()
 
         Try
-            Dim DT As WelleVel_SDK.Data.Security.Security_UserDataTable
-            DT = WelleVel_SDK.Rules.Security.Security_User.GetList
+            Dim DT As DataPLAN_SDK.Data.Security.Security_UserDataTable
+            DT = DataPLAN_SDK.Rules.Security.Security_User.GetList
             ' Member names come from the column captions, so these must match the column names.
             cmbSecurityUser.DisplayMember = DT.NameColumn.Caption
             cmbSecurityUser.ValueMember = DT.IdColumn.Caption

@@ -1,0 +1,92 @@
+Imports xPlanToolkit.Windows.Form.MessageBox
+
+Namespace Forms.Options.Bank
+    ''' <summary>
+    ''' The archive's banks, kept as the feature values are: a name is added from the box, modified
+    ''' through an input box and deleted into the trash.
+    ''' </summary>
+    Public Class frmDataPLAN_Bank
+        Inherits frmBase
+
+        Private WithEvents txtValue As New TextBox With {.Dock = DockStyle.Fill}
+        Private WithEvents btnAdd As New Controls.Button With {.Text = "&Aggiungi", .Dock = DockStyle.Right}
+        Private WithEvents DGW As New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False, .MultiSelect = False, .SelectionMode = DataGridViewSelectionMode.FullRowSelect, .AutoGenerateColumns = False, .RowHeadersVisible = False}
+        Private tsMain As New Controls.ToolStrip
+        Private WithEvents btnModify As New ToolStripButton("&Modifica")
+        Private WithEvents btnDelete As New ToolStripButton("&Elimina")
+
+        Public Sub New()
+            Text = "Banca"
+            KeyPreview = True
+            Size = New Size(420, 360)
+            DGW.Columns.Add(New DataGridViewTextBoxColumn With {.DataPropertyName = "Id", .Visible = False})
+            DGW.Columns.Add(New DataGridViewTextBoxColumn With {.DataPropertyName = "Name", .HeaderText = "Banca", .AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill})
+            Dim pnl As New Panel With {.Dock = DockStyle.Top, .Height = 26}
+            pnl.Controls.AddRange(New Control() {txtValue, btnAdd})
+            tsMain.Items.AddRange(New ToolStripItem() {btnModify, btnDelete})
+            Controls.AddRange(New Control() {DGW, pnl, tsMain})
+            txtValue.CharacterCasing = Rules.Setting.Common.CharacterCasing
+
+            Dim _enabled As Boolean = Rules.Security.Common.CheckPermission(Rules.Security.Common.Entity_Options, Rules.Security.Common.PermitionType.Modify)
+            btnAdd.Enabled = _enabled
+            btnModify.Enabled = _enabled
+            btnDelete.Enabled = _enabled
+            Fill()
+        End Sub
+
+        Private Sub frm_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
+            If e.KeyCode = Keys.Escape Then Dispose()
+        End Sub
+
+        Private Sub Fill()
+            Try
+                DGW.DataSource = Rules.Setting.Bank.GetList()
+            Catch ex As Exception
+                Dialog.Show(ex)
+            End Try
+        End Sub
+
+        Private Sub btnAdd_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnAdd.Click
+            Try
+                If txtValue.Text <> String.Empty AndAlso Dialog.Show("Sei sicuro?", Text, MessageBoxButtons.YesNo, Dialog.Icon.Question) = DialogResult.Yes Then
+                    Rules.Setting.Bank.AddNew(txtValue.Text)
+                    txtValue.Text = String.Empty
+                    Fill()
+                End If
+            Catch ex As Exception
+                Dialog.Show(ex)
+            End Try
+        End Sub
+
+        Private Sub btnModify_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnModify.Click
+            Try
+                If DGW.SelectedRows.Count = 0 Then
+                    Dialog.Show("Nessuna riga selezionata", "Si sono verificati i seguenti errori:", MessageBoxButtons.OK, Dialog.Icon.Error)
+                    Return
+                End If
+                Dim name As String = InputBox("Modifica la banca:", "Modifica valore...", CStr(DGW.SelectedRows(0).Cells(1).Value))
+                If name <> String.Empty Then
+                    Rules.Setting.Bank.Modify(name, CLng(DGW.SelectedRows(0).Cells(0).Value))
+                    Fill()
+                End If
+            Catch ex As Exception
+                Dialog.Show(ex)
+            End Try
+        End Sub
+
+        Private Sub btnDelete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDelete.Click
+            Try
+                If DGW.SelectedRows.Count = 0 Then
+                    Dialog.Show("Nessuna riga selezionata", "Si sono verificati i seguenti errori:", MessageBoxButtons.OK, Dialog.Icon.Error)
+                    Return
+                End If
+                If Dialog.Show("Sei sicuro?", "Eliminazione...", MessageBoxButtons.YesNo, Dialog.Icon.Question) = DialogResult.Yes Then
+                    Rules.Setting.Bank.Delete(CLng(DGW.SelectedRows(0).Cells(0).Value))
+                    Fill()
+                End If
+            Catch ex As Exception
+                Dialog.Show(ex)
+            End Try
+        End Sub
+    End Class
+End Namespace
