@@ -1,5 +1,6 @@
 Namespace Rules
-    ''' <summary>Loads each assembly of a folder and keeps the types that implement the named interface.</summary>
+    ''' <summary>Loads each assembly of a folder and keeps the types that implement the named interface.
+    ''' An entity seen for the first time is stored and granted to user 1, the administrator.</summary>
     Public Class Library
         Public ReadOnly Property LoadedLibrarys As New List(Of DataPLAN_SDK.Common.LibraryInfo)
 
@@ -8,7 +9,10 @@ Namespace Rules
             For Each file As String In IO.Directory.GetFiles(folder, "*.dll")
                 For Each type As Type In Reflection.Assembly.LoadFrom(file).GetExportedTypes()
                     If type.IsClass AndAlso Not type.IsAbstract AndAlso Not IsNothing(type.GetInterface(interfaceName)) Then
-                        LoadedLibrarys.Add(New DataPLAN_SDK.Common.LibraryInfo(type))
+                        Dim info As New DataPLAN_SDK.Common.LibraryInfo(type)
+                        LoadedLibrarys.Add(info)
+                        Dim mng As DataPLAN_SDK.Common.ILibrary = info.CreateInstance()
+                        Security.Security_Entity.FirstSeen(mng.GetEntityName, mng.GetEntityDescription)
                     End If
                 Next
             Next

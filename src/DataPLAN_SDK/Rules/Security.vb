@@ -209,6 +209,21 @@ Namespace Rules.Security
             stored.Rows.Add(entityName, String.Empty, number)
             Write(stored, Common.Folder)
         End Sub
+
+        ''' <summary>Stores a module's entity the first time it is loaded, and grants it to user 1 (the administrator).</summary>
+        Friend Sub FirstSeen(ByVal entityName As String, ByVal description As String)
+            Dim stored As Data.Security.Security_EntityDataTable = Read(New Data.Security.Security_EntityDataTable, Common.Folder)
+            If stored.Select(stored.NameColumn.Caption & "='" & Replace(entityName, "'", "''") & "'").Length > 0 Then Exit Sub
+            stored.Rows.Add(entityName, description, String.Empty)
+            Write(stored, Common.Folder)
+            Dim permitions As New Data.Security.Security_UserPermitionDataTable
+            Dim row As Data.Security.Security_UserPermitionRow = permitions.NewRow()
+            row.IdUser = 1
+            row.EntityName = entityName
+            row.IdPermitionType = Common.PermitionType.Manage
+            permitions.Rows.Add(row)
+            Security_UserPermition.AddNew(permitions)
+        End Sub
     End Module
 End Namespace
 
