@@ -67,7 +67,7 @@ Namespace Common
 
         Public Function LicenseSetValue(ByVal entityName As String, ByVal number As String) As Boolean
             Rules.Security.Security_Entity.SetLicense(entityName, number)
-            Return True
+            Return Rules.Security.Security_Entity.GetLicense(entityName) = number
         End Function
     End Class
 End Namespace
