@@ -29,6 +29,12 @@ Namespace Rules.Common
             Return [Enum].GetName(GetType(SubEntity), subEntityType)
         End Function
 
+        ''' <summary>The name a record table is shown by in the trash, deadlines and history.</summary>
+        Friend Function SubEntityDescription(ByVal entityName As String, ByVal subEntityType As Integer) As String
+            If TableName(entityName, subEntityType) = "Feature" Then Return "Caratteristica"
+            Return "Banca"
+        End Function
+
         ''' <summary>The name a record is shown by: its Description, else its Name.</summary>
         Friend Function RecordName(ByVal row As DataRow) As String
             If row.Table.Columns.Contains("Description") Then Return row("Description").ToString
@@ -45,7 +51,13 @@ Namespace Rules.Common
         Public Sub EntityModify(ByVal entityName As String, ByVal subEntityType As Integer, ByVal id As Long)
             Dim formName As String = "frm" & TableName(entityName, subEntityType) & "_Single"
             For Each asm As Reflection.Assembly In AppDomain.CurrentDomain.GetAssemblies()
-                For Each type As Type In asm.GetTypes()
+                Dim types() As Type
+            Try
+                types = asm.GetTypes()
+            Catch ex As Reflection.ReflectionTypeLoadException
+                types = ex.Types.Where(Function(t) Not IsNothing(t)).ToArray
+            End Try
+            For Each type As Type In types
                     If type.Name = formName AndAlso GetType(Form).IsAssignableFrom(type) Then
                         Using frm As Form = CType(Activator.CreateInstance(type, id), Form)
                             frm.ShowDialog()
@@ -57,12 +69,13 @@ Namespace Rules.Common
             Throw New InvalidOperationException("Nessuna maschera di modifica per " & formName)
         End Sub
 
-        ''' <summary>Moves the record into the trash and writes it in the history.</summary>
+        ''' <summary>Moves the record into the trash, once, and writes it in the history.</summary>
         Public Sub EntityDelete(ByVal entityName As String, ByVal subEntityType As Integer, ByVal id As Long)
             Dim records As DataTable = ReadRecords(entityName, subEntityType)
+            If IsTrashed(entityName, subEntityType, id) Then Exit Sub
             For Each row As DataRow In records.Select("Id=" & id)
                 Dim trash As Data.Common.TrashDataTable = Rules.Common.Trash.GetList()
-                trash.Rows.Add(id, Nothing, entityName, "Opzioni", subEntityType, TableName(entityName, subEntityType), RecordName(row))
+                trash.Rows.Add(id, Nothing, entityName, "Opzioni", subEntityType, SubEntityDescription(entityName, subEntityType), RecordName(row))
                 Write(trash, Archives.ArchiveFolder)
                 Security.Security_UserAction.Add("Eliminazione", entityName, subEntityType, id, RecordName(row))
             Next
@@ -93,7 +106,7 @@ Namespace Rules.Common
             Write(trash, Archives.ArchiveFolder)
         End Sub
 
-        ''' <summary>Removes the record for good, with the list values of a feature.</summary>
+        ''' <summary>Removes the record for good, with its deadlines and the list values of a feature.</summary>
         Public Sub Delete(ByVal entityName As String, ByVal subEntityType As Integer, ByVal id As Long)
             Dim records As DataTable = Entity.ReadRecords(entityName, subEntityType)
             records.Select("Id=" & id).ToList.ForEach(Sub(r) r.Delete())
@@ -103,6 +116,9 @@ Namespace Rules.Common
                 values.Select("IdFeature=" & id).ToList.ForEach(Sub(r) r.Delete())
                 Write(values, Archives.ArchiveFolder)
             End If
+            Dim deadlines As Data.Common.DeadlineDataTable = Read(New Data.Common.DeadlineDataTable, Archives.ArchiveFolder)
+            deadlines.Select("EntityName='" & Replace(entityName, "'", "''") & "' AND SubEntityType=" & subEntityType & " AND Id=" & id).ToList.ForEach(Sub(r) r.Delete())
+            Write(deadlines, Archives.ArchiveFolder)
             Undo(entityName, subEntityType, id)
         End Sub
     End Module

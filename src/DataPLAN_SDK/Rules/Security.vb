@@ -217,7 +217,7 @@ Namespace Rules.Security
     Public Module Security_UserAction
         Friend Sub Add(ByVal action As String, ByVal entityName As String, ByVal subEntityType As Integer, ByVal id As Long, ByVal name As String)
             Dim table As Data.Security.Security_UserActionDataTable = Read(New Data.Security.Security_UserActionDataTable, Archives.ArchiveFolder)
-            table.Rows.Add(id, Nothing, action, Common.UserInfoCurrent.Username, Now, entityName, "Opzioni", subEntityType, Rules.Common.Entity.TableName(entityName, subEntityType), name, False)
+            table.Rows.Add(id, Nothing, action, Common.UserInfoCurrent.Username, Now, entityName, "Opzioni", subEntityType, Rules.Common.Entity.SubEntityDescription(entityName, subEntityType), name, False)
             Write(table, Archives.ArchiveFolder)
         End Sub
 
