@@ -13,7 +13,17 @@ Namespace Data
             For i As Integer = 0 To columns.Length - 1 Step 2
                 Me.Columns.Add(CStr(columns(i)), CType(columns(i + 1), Type))
             Next
+            ' A grid's image column cannot show an empty value under Mono: a row with no image of
+            ' its own gets a blank one.
+            If Me.Columns.Contains("Image") Then Me.Columns("Image").DefaultValue = BlankImage()
         End Sub
+
+        Private Shared Function BlankImage() As Byte()
+            Using bmp As New Bitmap(16, 16), stream As New IO.MemoryStream
+                bmp.Save(stream, Imaging.ImageFormat.Png)
+                Return stream.ToArray
+            End Using
+        End Function
 
         Default Public ReadOnly Property Item(ByVal index As Integer) As TRow
             Get
