@@ -51,6 +51,7 @@ Public Class TrashTests
         Dim id As Long = FeatureId("Colore")
         AddDeadline(id, Today.AddDays(-1))
         Assert.That(Deadline.GetList().Rows.Count, [Is].EqualTo(1))
+        Assert.That(Deadline.GetList().Rows(0).IsNull("Image"), [Is].False)
 
         Entity.EntityDelete(Security.Entity_Options, Entity.SubEntity.Feature, id)
 
