@@ -52,12 +52,12 @@ Namespace Rules.Common
             Dim formName As String = "frm" & TableName(entityName, subEntityType) & "_Single"
             For Each asm As Reflection.Assembly In AppDomain.CurrentDomain.GetAssemblies()
                 Dim types() As Type
-            Try
-                types = asm.GetTypes()
-            Catch ex As Reflection.ReflectionTypeLoadException
-                types = ex.Types.Where(Function(t) Not IsNothing(t)).ToArray
-            End Try
-            For Each type As Type In types
+                Try
+                    types = asm.GetTypes()
+                Catch ex As Reflection.ReflectionTypeLoadException
+                    types = ex.Types.Where(Function(t) Not IsNothing(t)).ToArray
+                End Try
+                For Each type As Type In types
                     If type.Name = formName AndAlso GetType(Form).IsAssignableFrom(type) Then
                         Using frm As Form = CType(Activator.CreateInstance(type, id), Form)
                             frm.ShowDialog()
