@@ -679,7 +679,6 @@ Public Class frmMenuCompact
                 Case "DataPLAN_Deadline"
                     Dim deadlineForm As New frmDeadline()
                     deadlineForm.ShowDialog(Me)
-                    Trash()
                     deadlineForm = Nothing
                 Case Else
                     lblAction.Text = "Caricamento voce sottomenu..."

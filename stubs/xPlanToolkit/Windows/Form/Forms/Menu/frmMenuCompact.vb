@@ -218,7 +218,6 @@ Namespace Windows.Form.Forms.Menu
             If e.Button = MouseButtons.Left Then
                 tvMenu.SelectedNode = e.Node
                 RaiseEvent MenuClick(e.Node)
-                EnableAfterModal()
             End If
         End Sub
 
@@ -226,22 +225,11 @@ Namespace Windows.Form.Forms.Menu
             If e.KeyCode = Keys.Enter AndAlso tvMenu.SelectedNode IsNot Nothing Then
                 e.Handled = True
                 RaiseEvent MenuClick(tvMenu.SelectedNode)
-                EnableAfterModal()
             End If
         End Sub
 
         Private Sub lvMenu_ItemActivate(ByVal sender As Object, ByVal e As EventArgs) Handles lvMenu.ItemActivate
             If lvMenu.SelectedItems.Count > 0 Then RaiseEvent SubMenuClick(lvMenu.SelectedItems(0))
-            EnableAfterModal()
-        End Sub
-
-        ''' <summary>
-        ''' Under Mono a modal window that disposes itself, as the program's windows do on Escape or
-        ''' when their list empties, leaves the menu disabled; the menu takes its state back once
-        ''' the window it opened has returned.
-        ''' </summary>
-        Private Sub EnableAfterModal()
-            If Not Enabled Then Enabled = True
         End Sub
 
         ''' <summary>Paints a tool strip flat in its BackColor, so the light text on it stays readable.</summary>
