@@ -23,6 +23,7 @@ Namespace Forms
                         ' instead of ending startup.
                         DataPLAN_SDK.Rules.Security.Common.UserInfoCurrent = DataPLAN_SDK.Rules.Security.Security_User.CheckLogin(DataPLAN.Common.Configuration.autoIdUserLogin, DataPLAN.Common.Configuration.autoPwdLogin)
                         If Not IsNothing(DataPLAN_SDK.Rules.Security.Common.UserInfoCurrent) Then
+                            DataPLAN.Common.Configuration.lastIdUserLogin = DataPLAN_SDK.Rules.Security.Common.UserInfoCurrent.Id
                             Start()
                         Else
                             Login()

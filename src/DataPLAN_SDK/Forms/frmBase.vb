@@ -4,15 +4,27 @@ Namespace Forms
         Inherits System.Windows.Forms.Form
 
         ''' <summary>
-        ''' Under Mono a focused grid takes Escape and F2 for itself before the form's key preview,
-        ''' so the windows' KeyDown (close, modify) gets them here, raised once this key is done.
+        ''' Under Mono a focused grid takes F2 for itself before the form's key preview, so the
+        ''' windows' KeyDown (modify) gets it here.
         ''' </summary>
         Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
-            If KeyPreview AndAlso (keyData = System.Windows.Forms.Keys.Escape OrElse keyData = System.Windows.Forms.Keys.F2) AndAlso TypeOf System.Windows.Forms.Control.FromHandle(msg.HWnd) Is System.Windows.Forms.DataGridView Then
-                BeginInvoke(New Action(Of System.Windows.Forms.KeyEventArgs)(AddressOf OnKeyDown), New System.Windows.Forms.KeyEventArgs(keyData))
+            If KeyPreview AndAlso keyData = System.Windows.Forms.Keys.F2 AndAlso TypeOf System.Windows.Forms.Control.FromHandle(msg.HWnd) Is System.Windows.Forms.DataGridView Then
+                OnKeyDown(New System.Windows.Forms.KeyEventArgs(keyData))
                 Return True
             End If
             Return MyBase.ProcessCmdKey(msg, keyData)
         End Function
+
+        ''' <summary>
+        ''' The windows close their dialogs with Dispose; under Mono a dialog disposed while shown
+        ''' leaves the windows under it disabled, so a shown dialog is closed instead, as Windows does.
+        ''' </summary>
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            If disposing AndAlso Modal AndAlso Visible Then
+                Close()
+                Return
+            End If
+            MyBase.Dispose(disposing)
+        End Sub
     End Class
 End Namespace
