@@ -4,6 +4,18 @@ Namespace Forms
         Inherits System.Windows.Forms.Form
 
         ''' <summary>
+        ''' Under Mono a focused grid takes F2 for itself before the form's key preview, so the
+        ''' windows' KeyDown (modify) gets it here.
+        ''' </summary>
+        Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
+            If KeyPreview AndAlso keyData = System.Windows.Forms.Keys.F2 AndAlso TypeOf System.Windows.Forms.Control.FromHandle(msg.HWnd) Is System.Windows.Forms.DataGridView Then
+                OnKeyDown(New System.Windows.Forms.KeyEventArgs(keyData))
+                Return True
+            End If
+            Return MyBase.ProcessCmdKey(msg, keyData)
+        End Function
+
+        ''' <summary>
         ''' The windows close themselves with Dispose. A modal one is closed first, so that its
         ''' ShowDialog returns: under Mono a modal window disposed without closing keeps its owner
         ''' waiting.
