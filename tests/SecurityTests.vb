@@ -92,14 +92,14 @@ Public Class SecurityTests
             Assert.That(held.Rows(0)("EntityDescription"), [Is].EqualTo("Opzioni"))
             Assert.That(held.Rows(0)("PermitionType"), [Is].EqualTo("Lettura"))
             Dim offered As DataView = CType(CType(Member(frm, "cmbEntity"), ComboBox).DataSource, DataTable).DefaultView
-            Assert.That(offered.Count, [Is].EqualTo(2))
+            Assert.That(offered.Count, [Is].EqualTo(Security_Entity.GetList.Rows.Count - 1))
             Assert.That(offered.ToTable.Select("Name='" & Common.Entity_Options & "'").Length, [Is].EqualTo(0))
             Assert.That(CType(CType(Member(frm, "cmbPermissionType"), ComboBox).DataSource, DataTable).Rows.Count, [Is].EqualTo(3))
         End Using
 
         Security_UserPermition.Delete(Security_UserPermition.GetListByIdUser(id)(0)("Id"))
         Using frm As New DataPLAN.Forms.Security.frmSecurityUserPermition(id)
-            Assert.That(CType(CType(Member(frm, "cmbEntity"), ComboBox).DataSource, DataTable).DefaultView.Count, [Is].EqualTo(3))
+            Assert.That(CType(CType(Member(frm, "cmbEntity"), ComboBox).DataSource, DataTable).DefaultView.Count, [Is].EqualTo(Security_Entity.GetList.Rows.Count))
         End Using
     End Sub
 
