@@ -2,14 +2,15 @@ Imports xPlanToolkit.Windows.Form.MessageBox
 
 Namespace Forms.Options.Bank
     ''' <summary>
-    ''' The archive's banks, kept as the feature values are: a name is added from the box, modified
-    ''' through an input box and deleted into the trash.
+    ''' The archive's banks, kept as the feature values are and laid out as their window: the tool
+    ''' strip over the list, the name box and the add button below; a name is modified through an
+    ''' input box and deleted into the trash.
     ''' </summary>
     Public Class frmDataPLAN_Bank
         Inherits frmBase
 
-        Private WithEvents txtValue As New TextBox With {.Dock = DockStyle.Fill}
-        Private WithEvents btnAdd As New Controls.Button With {.Text = "&Aggiungi", .Dock = DockStyle.Right}
+        Private WithEvents txtValue As New TextBox With {.Location = New Point(83, 4), .Width = 290, .Anchor = AnchorStyles.Left Or AnchorStyles.Right Or AnchorStyles.Top}
+        Private WithEvents btnAdd As New Controls.Button With {.Text = "&Aggiungi banca", .Size = New Size(123, 23), .Location = New Point(250, 4), .Anchor = AnchorStyles.Right Or AnchorStyles.Top}
         Private WithEvents DGW As New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False, .MultiSelect = False, .SelectionMode = DataGridViewSelectionMode.FullRowSelect, .AutoGenerateColumns = False, .RowHeadersVisible = False}
         Private tsMain As New Controls.ToolStrip
         Private WithEvents btnModify As New ToolStripButton("&Modifica")
@@ -18,13 +19,17 @@ Namespace Forms.Options.Bank
         Public Sub New()
             Text = "Banca"
             KeyPreview = True
-            Size = New Size(420, 360)
+            ClientSize = New Size(385, 300)
+            BackColor = Color.Lavender
+            AcceptButton = btnAdd
             DGW.Columns.Add(New DataGridViewTextBoxColumn With {.DataPropertyName = "Id", .Visible = False})
             DGW.Columns.Add(New DataGridViewTextBoxColumn With {.DataPropertyName = "Name", .HeaderText = "Banca", .AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill})
-            Dim pnl As New Panel With {.Dock = DockStyle.Top, .Height = 26}
-            pnl.Controls.AddRange(New Control() {txtValue, btnAdd})
+            Dim pnlValue As New Panel With {.Dock = DockStyle.Bottom, .Size = New Size(385, 28)}
+            pnlValue.Controls.AddRange(New Control() {New Label With {.Text = "Banca:", .AutoSize = True, .Location = New Point(37, 7)}, txtValue})
+            Dim pnlAdd As New Panel With {.Dock = DockStyle.Bottom, .Size = New Size(385, 30), .BackColor = Color.White}
+            pnlAdd.Controls.Add(btnAdd)
             tsMain.Items.AddRange(New ToolStripItem() {btnModify, btnDelete})
-            Controls.AddRange(New Control() {DGW, pnl, tsMain})
+            Controls.AddRange(New Control() {DGW, tsMain, pnlValue, pnlAdd})
             txtValue.CharacterCasing = Rules.Setting.Common.CharacterCasing
 
             Dim _enabled As Boolean = Rules.Security.Common.CheckPermission(Rules.Security.Common.Entity_Options, Rules.Security.Common.PermitionType.Modify)
