@@ -88,11 +88,15 @@ Public Class OptionsTests
     <Test>
     Public Sub FeatureOfAnotherTypeThanListHasNoValuesButton()
         OpenArchive("Alfa")
+        Feature.AddNew("Colore", xPlanToolkit.Drawing.Format.Common.Value.List)
         Feature.AddNew("Peso", xPlanToolkit.Drawing.Format.Common.Value.Number)
         Using frm As New DataPLAN.Forms.Options.Feature.frmFeature
             frm.Show()
             Application.DoEvents()
-            Assert.That(CType(Member(frm, "DGW"), DataGridView).Rows.Count, [Is].EqualTo(1))
+            Dim grid As DataGridView = CType(Member(frm, "DGW"), DataGridView)
+            Assert.That(grid.Rows.Count, [Is].EqualTo(2))
+            Assert.That(Member(frm, "btnListValue").Enabled, [Is].True)
+            grid.Rows(1).Selected = True
             Assert.That(Member(frm, "btnListValue").Enabled, [Is].False)
             Assert.That(Member(frm, "btnNew").Enabled, [Is].True)
         End Using
