@@ -76,9 +76,6 @@ Public Class frmOptions
         Using frm As New frmQuickBar
             frm.ShowDialog(Me)
         End Using
-        ' Under Mono a modal form closed by Dispose (as Escape closes the quick bar) leaves its
-        ' owner disabled; the options stay usable.
-        Me.Enabled = True
     End Sub
 
     Private Sub btnBackupPath_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBackupPath.Click
