@@ -14,40 +14,64 @@ Namespace Rules
             End Get
         End Property
 
+        ''' <summary>The archive folders, by name.</summary>
         Public Function GetList() As IO.DirectoryInfo()
-            Return IO.Directory.CreateDirectory(ArchivePath).GetDirectories()
+            Dim folders As IO.DirectoryInfo() = IO.Directory.CreateDirectory(ArchivePath).GetDirectories()
+            Array.Sort(folders, Function(a, b) String.Compare(a.Name, b.Name, StringComparison.CurrentCultureIgnoreCase))
+            Return folders
         End Function
 
+        ''' <summary>Creates the archive's folder with its empty stores. A name taken (in any case) or not valid as a folder name creates nothing.</summary>
         Public Sub Create(ByVal name As String)
-            If Not xPlanToolkit.IO.File.IsValidFileName(name) Then Throw New ArgumentException("Nome archivio non valido: " & name)
-            Dim folder As String = IO.Path.Combine(ArchivePath, name)
-            If IO.Directory.Exists(folder) Then Throw New ArgumentException("L'archivio " & name & " esiste già.")
-            For Each table As DataTable In New Data.Setting().Tables
-                DataAccess.Write(table, folder)
+            CheckName(name)
+            For Each folder As IO.DirectoryInfo In GetList()
+                If String.Equals(folder.Name, name, StringComparison.OrdinalIgnoreCase) Then Throw New ArgumentException("L'archivio " & folder.Name & " esiste già.")
             Next
-            For Each table As DataTable In New Data.Common().Tables
-                DataAccess.Write(table, folder)
+            Dim path As String = IO.Path.Combine(ArchivePath, name)
+            ' The feature types are not stored: Feature.GetFeature_Type makes them.
+            For Each table As DataTable In New DataTable() {New Data.Setting.FeatureDataTable, New Data.Setting.Feature_List_ValueDataTable,
+                    New Data.Setting.Quick_BarDataTable, New Data.Setting.BankDataTable, New Data.Common.TrashDataTable,
+                    New Data.Common.DeadlineDataTable, New Data.Security.Security_UserActionDataTable}
+                DataAccess.Write(table, path)
             Next
-            DataAccess.Write(New Data.Security.Security_UserActionDataTable, folder)
         End Sub
 
+        ''' <summary>Removes the archive's folder and all its stores. The open archive is not removed.</summary>
         Public Sub Delete(ByVal name As String)
-            IO.Directory.Delete(IO.Path.Combine(ArchivePath, name), True)
+            Dim folder As String = Existing(name)
+            If String.Equals(name, Setting.SettingArchive.ArchiveCurrent, StringComparison.OrdinalIgnoreCase) Then
+                Throw New InvalidOperationException("L'archivio " & name & " è quello in uso: caricarne un altro prima di eliminarlo.")
+            End If
+            IO.Directory.Delete(folder, True)
         End Sub
 
+        ''' <summary>Makes the archive the current one: every later read and write uses its folder.</summary>
         Public Sub Load(ByVal name As String)
-            If Not IO.Directory.Exists(IO.Path.Combine(ArchivePath, name)) Then Throw New IO.DirectoryNotFoundException("L'archivio " & name & " non esiste.")
+            Existing(name)
             Setting.SettingArchive.ArchiveCurrent = name
         End Sub
 
-        ''' <summary>True when the current archive is named and its folder exists.</summary>
+        ''' <summary>True when the current archive's name is a valid folder name and its folder exists.</summary>
         Public Function CheckArchive() As Boolean
-            Return Not String.IsNullOrEmpty(Setting.SettingArchive.ArchiveCurrent) AndAlso IO.Directory.Exists(ArchiveFolder)
+            Return xPlanToolkit.IO.File.IsValidFileName(Setting.SettingArchive.ArchiveCurrent) AndAlso IO.Directory.Exists(ArchiveFolder)
+        End Function
+
+        Private Sub CheckName(ByVal name As String)
+            If Not xPlanToolkit.IO.File.IsValidFileName(name) Then Throw New ArgumentException("Il nome """ & name & """ non è valido come nome di archivio.")
+        End Sub
+
+        ''' <summary>The folder of the archive named, which must exist.</summary>
+        Private Function Existing(ByVal name As String) As String
+            CheckName(name)
+            Dim folder As String = IO.Path.Combine(ArchivePath, name)
+            If Not IO.Directory.Exists(folder) Then Throw New IO.DirectoryNotFoundException("L'archivio " & name & " non esiste.")
+            Return folder
         End Function
     End Module
 
     ''' <summary>Backups of the current archive, at BackupPath\archive\yyyy-MM-dd HH-mm-ss.</summary>
     Public Module BackUp
+        ''' <summary>How often Check makes a backup; None makes none.</summary>
         Public Enum FrequencyType
             None = 0
             Daily = 1
@@ -55,31 +79,53 @@ Namespace Rules
             Monthly = 3
         End Enum
 
+        ''' <summary>The name format of a backup version's folder.</summary>
+        Public Const VersionFormat As String = "yyyy-MM-dd HH-mm-ss"
+
+        ''' <summary>path\current archive (withArchive) or path, created when missing.</summary>
         Public Function CreateBackupPath(ByVal path As String, ByVal withArchive As Boolean) As IO.DirectoryInfo
-            If withArchive Then path = IO.Path.Combine(path, Setting.SettingArchive.ArchiveCurrent)
+            If String.IsNullOrEmpty(path) Then Throw New ArgumentException("Cartella delle copie di riserva non indicata.")
+            If withArchive Then
+                If Not xPlanToolkit.IO.File.IsValidFileName(Setting.SettingArchive.ArchiveCurrent) Then Throw New InvalidOperationException("Nessun archivio caricato.")
+                path = IO.Path.Combine(path, Setting.SettingArchive.ArchiveCurrent)
+            End If
             Return IO.Directory.CreateDirectory(path)
         End Function
 
+        ''' <summary>Copies the current archive's files into folder.</summary>
         Public Sub Execute(ByVal folder As IO.DirectoryInfo)
+            If Not Archives.CheckArchive Then Throw New IO.DirectoryNotFoundException("L'archivio " & Setting.SettingArchive.ArchiveCurrent & " non esiste.")
+            Dim source As String = IO.Path.GetFullPath(Archives.ArchiveFolder).TrimEnd(IO.Path.DirectorySeparatorChar) & IO.Path.DirectorySeparatorChar
+            If (folder.FullName & IO.Path.DirectorySeparatorChar).StartsWith(source, StringComparison.OrdinalIgnoreCase) Then
+                Throw New ArgumentException("La copia di riserva non può stare nella cartella dell'archivio.")
+            End If
             xPlanToolkit.IO.Directory.Copy(Archives.ArchiveFolder, folder.FullName, True)
         End Sub
 
-        ''' <summary>Makes a backup when the newest one is older than the frequency's period.</summary>
-        Public Sub Check(ByVal path As String, ByVal frequency As FrequencyType)
-            If frequency = FrequencyType.None OrElse Not Archives.CheckArchive Then Exit Sub
+        ''' <summary>
+        ''' Makes a backup of the current archive at path\archive\now when the newest one there is
+        ''' older than the frequency's period; returns its folder, or Nothing when none was due.
+        ''' </summary>
+        Public Function Check(ByVal path As String, ByVal frequency As FrequencyType) As IO.DirectoryInfo
+            If frequency = FrequencyType.None OrElse Not Archives.CheckArchive Then Return Nothing
             Dim root As IO.DirectoryInfo = CreateBackupPath(path, True)
             Dim newest As Date = Date.MinValue
             For Each version As IO.DirectoryInfo In root.GetDirectories()
                 Dim made As Date
-                If Date.TryParseExact(version.Name, "yyyy-MM-dd HH-mm-ss", Nothing, Globalization.DateTimeStyles.None, made) AndAlso made > newest Then newest = made
+                If Date.TryParseExact(version.Name, VersionFormat, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, made) AndAlso made > newest Then newest = made
             Next
             Dim due As Date
             Select Case frequency
                 Case FrequencyType.Daily : due = newest.AddDays(1)
                 Case FrequencyType.Weekly : due = newest.AddDays(7)
-                Case Else : due = newest.AddMonths(1)
+                Case FrequencyType.Monthly : due = newest.AddMonths(1)
+                Case Else : Throw New ArgumentOutOfRangeException("frequency", frequency, "Frequenza delle copie di riserva non valida.")
             End Select
-            If Now >= due Then Execute(New IO.DirectoryInfo(IO.Path.Combine(root.FullName, Format(Now, "yyyy-MM-dd HH-mm-ss"))))
-        End Sub
+            Dim start As Date = Now
+            If start < due Then Return Nothing
+            Dim folder As New IO.DirectoryInfo(IO.Path.Combine(root.FullName, start.ToString(VersionFormat, Globalization.CultureInfo.InvariantCulture)))
+            Execute(folder)
+            Return folder
+        End Function
     End Module
 End Namespace

@@ -1,0 +1,210 @@
+Imports DataPLAN_SDK.Rules
+Imports DataPLAN.Forms.Options
+
+''' <summary>A fresh server with the archives Alfa and Beta; the program's archive and backup settings are put back after.</summary>
+Public MustInherit Class ArchiveTestData
+    Inherits TestData
+
+    Private m_Archive As String
+    Private m_BackupPath As String
+    Private m_Frequency As BackUp.FrequencyType
+
+    <SetUp>
+    Public Sub CreateArchives()
+        m_Archive = DataPLAN.Common.Configuration.archiveCurrent
+        m_BackupPath = DataPLAN.Common.Configuration.BackupPath
+        m_Frequency = DataPLAN.Common.Configuration.BackupFrequecyType
+        DataPLAN.Common.Configuration.BackupPath = IO.Path.Combine(Folder, "Backup")
+        DataPLAN.Common.Configuration.BackupFrequecyType = BackUp.FrequencyType.None
+        SignInAdmin()
+        Archives.Create("Alfa")
+        Archives.Create("Beta")
+    End Sub
+
+    <TearDown>
+    Public Sub PutSettingsBack()
+        DataPLAN.Common.Configuration.archiveCurrent = If(m_Archive, String.Empty)
+        DataPLAN.Common.Configuration.BackupPath = m_BackupPath
+        DataPLAN.Common.Configuration.BackupFrequecyType = m_Frequency
+    End Sub
+
+    ''' <summary>
+    ''' Shows the menu, whose Load runs Init, and waits for its background loads (trash and
+    ''' deadlines) to have set their tree nodes, which they could not do on a closed menu.
+    ''' </summary>
+    Protected Shared Function OpenMenu() As DataPLAN.Forms.frmMenuCompact
+        Dim menu As New DataPLAN.Forms.frmMenuCompact
+        menu.Show()
+        Dim tree As TreeView = Dialogs.Member(menu, "tvMenu")
+        Dim limit As Date = Now.AddSeconds(20)
+        Do While tree.Nodes.Cast(Of TreeNode).Any(Function(n) n.Text = "Caricamento in corso...") AndAlso Now < limit
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Return menu
+    End Function
+
+    Protected Shared Function Names() As String()
+        Return Archives.GetList.Select(Function(d) d.Name).ToArray
+    End Function
+
+    Protected Shared Sub SetFirmName(ByVal name As String)
+        Dim firm As New Setup.Firm.Item With {.Name = name}
+        firm.Save()
+    End Sub
+
+    Protected Shared Function FirmName() As String
+        Dim firm As New Setup.Firm.Item
+        firm.Load()
+        Return firm.Name
+    End Function
+End Class
+
+Public Class ArchiveTests
+    Inherits ArchiveTestData
+
+    Private Shared Function OpenArchiveForm() As frmArchive
+        Dim frm As New frmArchive
+        frm.Show()
+        Return frm
+    End Function
+
+    Private Shared Function Rows(ByVal frm As frmArchive) As String()
+        Return CType(Dialogs.Member(frm, "lvArchive"), ListView).Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray
+    End Function
+
+    Private Shared Sub SelectRow(ByVal frm As Form, ByVal name As String)
+        Dim list As ListView = Dialogs.Member(frm, "lvArchive")
+        list.Items.Cast(Of ListViewItem).First(Function(i) i.Text = name).Selected = True
+    End Sub
+
+    Private Shared Sub Press(ByVal frm As Form, ByVal key As Keys)
+        Dialogs.Call(frm, "OnKeyDown", New KeyEventArgs(key))
+    End Sub
+
+    Private Shared Sub Click(ByVal frm As Form, ByVal button As String)
+        CType(Dialogs.Member(frm, button), ToolStripButton).PerformClick()
+    End Sub
+
+    <Test>
+    Public Sub TheListShowsOneRowPerArchiveFolder()
+        Using frm As frmArchive = OpenArchiveForm()
+            Assert.That(Rows(frm), [Is].EqualTo({"Alfa", "Beta"}))
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub NewAsksANameAndCreatesAnEmptyArchiveWithItsStores()
+        Using frm As frmArchive = OpenArchiveForm(), answers As New Dialogs(Dialogs.Type("Gamma"))
+            Press(frm, Keys.F3)
+            Assert.That(answers.Said("Creazione nuovo archivio"), [Is].True)
+            Assert.That(Rows(frm), [Is].EqualTo({"Alfa", "Beta", "Gamma"}))
+        End Using
+        For Each store As String In {"Feature", "Feature_List_Value", "Quick_Bar", "Bank", "Trash", "Deadline", "Security_UserAction"}
+            Assert.That(IO.File.Exists(IO.Path.Combine(Archives.ArchivePath, "Gamma", store & ".xml")), [Is].True, store)
+        Next
+        Archives.Load("Gamma")
+        Assert.That(Setting.Feature.GetList().Rows.Count, [Is].EqualTo(0))
+    End Sub
+
+    <Test>
+    Public Sub NewRefusesATakenOrInvalidNameWithAMessageAndCreatesNothing()
+        Using frm As frmArchive = OpenArchiveForm(), answers As New Dialogs(Dialogs.Type("alfa"), Dialogs.Answer(DialogResult.OK), Dialogs.Type("a:b"), Dialogs.Answer(DialogResult.OK))
+            Press(frm, Keys.F3)
+            Press(frm, Keys.F3)
+            Assert.That(answers.Said("esiste già"), [Is].True)
+            Assert.That(answers.Said("non è valido"), [Is].True)
+            Assert.That(Rows(frm), [Is].EqualTo({"Alfa", "Beta"}))
+        End Using
+        Assert.That(Names, [Is].EqualTo({"Alfa", "Beta"}))
+    End Sub
+
+    <Test>
+    Public Sub DeleteRemovesTheSelectedArchiveAfterSeiSicuro()
+        Using frm As frmArchive = OpenArchiveForm(), answers As New Dialogs(Dialogs.Answer(DialogResult.No), Dialogs.Answer(DialogResult.Yes))
+            SelectRow(frm, "Beta")
+            Press(frm, Keys.Delete)
+            Assert.That(Names, [Is].EqualTo({"Alfa", "Beta"}))
+            SelectRow(frm, "Beta")
+            Press(frm, Keys.Delete)
+            Assert.That(answers.Said("Sei sicuro?"), [Is].True)
+            Assert.That(Rows(frm), [Is].EqualTo({"Alfa"}))
+        End Using
+        Assert.That(Names, [Is].EqualTo({"Alfa"}))
+    End Sub
+
+    <Test>
+    Public Sub LoadMakesTheSelectedArchiveTheCurrentOneForEveryLaterRead()
+        Archives.Load("Beta")
+        SetFirmName("Ditta Beta")
+        Archives.Load("Alfa")
+        SetFirmName("Ditta Alfa")
+        Using frm As frmArchive = OpenArchiveForm(), answers As New Dialogs(Dialogs.Answer(DialogResult.Yes))
+            SelectRow(frm, "Beta")
+            ' A double click on the row loads it, as the load button does.
+            Dialogs.Call(Dialogs.Member(frm, "lvArchive"), "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0))
+            Assert.That(frm.DialogResult, [Is].EqualTo(DialogResult.OK))
+        End Using
+        Assert.That(DataPLAN.Common.Configuration.archiveCurrent, [Is].EqualTo("Beta"))
+        Assert.That(Setting.SettingArchive.ArchiveCurrent, [Is].EqualTo("Beta"))
+        Assert.That(FirmName, [Is].EqualTo("Ditta Beta"))
+    End Sub
+
+    <Test>
+    Public Sub WithoutEditPermissionOnOptionsNewDeleteAndLoadAreDisabled()
+        Dim permitions As New DataPLAN_SDK.Data.Security.Security_UserPermitionDataTable
+        permitions.Rows.Add(0, 2, Security.Common.Entity_Options, Security.Common.PermitionType.Select)
+        Security.Security_UserPermition.AddNew(permitions)
+        Dim users As New DataPLAN_SDK.Data.Security.Security_UserDataTable
+        users.Rows.Add(2, "lettore", "Lettore", "pwd", String.Empty, String.Empty)
+        Security.Common.UserInfoCurrent = users(0)
+        Using frm As frmArchive = OpenArchiveForm()
+            For Each button As String In {"btnNew", "btnDelete", "btnLoad"}
+                Assert.That(CType(Dialogs.Member(frm, button), ToolStripButton).Enabled, [Is].False, button)
+            Next
+            Assert.That(CType(Dialogs.Member(frm, "btnRestore"), ToolStripButton).Enabled, [Is].True)
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub TheRulesRefuseTakenAndInvalidNames()
+        For Each name As String In {"Alfa", "BETA"}
+            Assert.That(Sub() Archives.Create(name), Throws.ArgumentException.With.Message.Contains("esiste già"), name)
+        Next
+        For Each name As String In {"", " ", "a/b", "a\b", "a:b", "a*", "fine.", "fine ", "..", "CON", "lpt1.txt"}
+            Assert.That(Sub() Archives.Create(name), Throws.ArgumentException.With.Message.Contains("non è valido"), name)
+        Next
+        Assert.That(Names, [Is].EqualTo({"Alfa", "Beta"}))
+        Assert.That(Sub() Archives.Delete(".."), Throws.ArgumentException)
+        Assert.That(Sub() Archives.Load("Nessuno"), Throws.InstanceOf(Of IO.DirectoryNotFoundException))
+        Archives.Load("Alfa")
+        Assert.That(Sub() Archives.Delete("Alfa"), Throws.InvalidOperationException)
+        Assert.That(Names, [Is].EqualTo({"Alfa", "Beta"}))
+    End Sub
+
+    <Test>
+    Public Sub CheckArchiveIsFalseWhenTheCurrentArchiveIsMissing()
+        Assert.That(Archives.CheckArchive, [Is].False)
+        Setting.SettingArchive.ArchiveCurrent = "Nessuno"
+        Assert.That(Archives.CheckArchive, [Is].False)
+        Archives.Load("Beta")
+        Assert.That(Archives.CheckArchive, [Is].True)
+        IO.Directory.Delete(IO.Path.Combine(Archives.ArchivePath, "Beta"), True)
+        Assert.That(Archives.CheckArchive, [Is].False)
+    End Sub
+
+    <Test>
+    Public Sub AtStartAMissingArchiveOpensTheArchiveWindowAndTheLabelShowsTheOneLoaded()
+        DataPLAN.Common.Configuration.archiveCurrent = "Nessuno"
+        Dim loadBeta As Action(Of Form) = Sub(f)
+                                              SelectRow(f, "Beta")
+                                              Click(f, "btnLoad")
+                                          End Sub
+        Using answers As New Dialogs(loadBeta, Dialogs.Answer(DialogResult.Yes)), menu As DataPLAN.Forms.frmMenuCompact = OpenMenu()
+            Assert.That(answers.Said("Gestione archivi"), [Is].True)
+            Assert.That(answers.Unanswered, [Is].Empty)
+            Assert.That(CType(Dialogs.Member(menu, "lblCurrentDatabase"), ToolStripItem).Text, [Is].EqualTo("Beta"))
+        End Using
+        Assert.That(Setting.SettingArchive.ArchiveCurrent, [Is].EqualTo("Beta"))
+    End Sub
+End Class

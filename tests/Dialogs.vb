@@ -1,0 +1,91 @@
+Imports System.Reflection
+
+''' <summary>
+''' Answers, one by one and in order, the modal windows that the code under test opens (message
+''' boxes, input boxes, forms), from a timer that ticks inside their message loops. A window left
+''' with no answer is cancelled, so that a test never hangs. Seen holds what each window said.
+''' </summary>
+Public NotInheritable Class Dialogs
+    Implements IDisposable
+
+    Private ReadOnly m_Answers As Queue(Of Action(Of Form))
+    Private ReadOnly m_Handled As New List(Of Form)
+    Private WithEvents m_Timer As New Timer With {.Interval = 50}
+    ''' <summary>Runs the answers on this thread's message loop, after the tick.</summary>
+    Private ReadOnly m_Invoker As New Control
+    Public ReadOnly Seen As New List(Of String)
+    ''' <summary>What the windows that found no answer left said.</summary>
+    Public ReadOnly Unanswered As New List(Of String)
+
+    Public Sub New(ByVal ParamArray answers As Action(Of Form)())
+        m_Answers = New Queue(Of Action(Of Form))(answers)
+        ' Windows of earlier tests that Mono still lists are not this test's.
+        m_Handled.AddRange(Application.OpenForms.Cast(Of Form))
+        m_Invoker.CreateControl()
+        m_Timer.Start()
+    End Sub
+
+    ''' <summary>Closes the window with the result, as its button would.</summary>
+    Public Shared Function Answer(ByVal result As DialogResult) As Action(Of Form)
+        Return Sub(f) f.DialogResult = result
+    End Function
+
+    ''' <summary>Types the text in the input box and confirms it.</summary>
+    Public Shared Function Type(ByVal text As String) As Action(Of Form)
+        Return Sub(f)
+                   f.Controls.OfType(Of TextBox).First.Text = text
+                   f.DialogResult = DialogResult.OK
+               End Sub
+    End Function
+
+    ''' <summary>True when a window said text (in its caption or message).</summary>
+    Public Function Said(ByVal text As String) As Boolean
+        Return Seen.Any(Function(s) s.Contains(text))
+    End Function
+
+    Private Sub m_Timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_Timer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+            If f.Modal AndAlso f.Visible AndAlso f.IsHandleCreated AndAlso Not m_Handled.Contains(f) Then
+                m_Handled.Add(f)
+                Dim message As FieldInfo = f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                Seen.Add(f.Text & " | " & If(message Is Nothing, String.Empty, CStr(message.GetValue(f))))
+                If m_Answers.Count = 0 Then Unanswered.Add(Seen.Last)
+                Dim act As Action(Of Form) = If(m_Answers.Count > 0, m_Answers.Dequeue(), Answer(DialogResult.Cancel))
+                ' Run after this tick: the timer does not tick again inside its own handler, and
+                ' an answer may open the next window.
+                m_Invoker.BeginInvoke(New Action(Sub() act(f)))
+                Exit For
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Reads a member (field or property, of any access) of the object by name.</summary>
+    Public Shared Function Member(ByVal obj As Object, ByVal name As String) As Object
+        Const flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim t As Type = obj.GetType
+        Do While t IsNot Nothing
+            Dim p As PropertyInfo = t.GetProperty(name, flags Or BindingFlags.DeclaredOnly)
+            If p IsNot Nothing Then Return p.GetValue(obj)
+            Dim fi As FieldInfo = t.GetField(name, flags Or BindingFlags.DeclaredOnly)
+            If fi IsNot Nothing Then Return fi.GetValue(obj)
+            t = t.BaseType
+        Loop
+        Throw New MissingMemberException(obj.GetType.Name, name)
+    End Function
+
+    ''' <summary>Calls a method (of any access) of the object by name.</summary>
+    Public Shared Function [Call](ByVal obj As Object, ByVal name As String, ByVal ParamArray args As Object()) As Object
+        Dim t As Type = obj.GetType
+        Do While t IsNot Nothing
+            Dim m As MethodInfo = t.GetMethod(name, BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.DeclaredOnly)
+            If m IsNot Nothing Then Return m.Invoke(obj, args)
+            t = t.BaseType
+        Loop
+        Throw New MissingMethodException(obj.GetType.Name, name)
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_Timer.Dispose()
+        m_Invoker.Dispose()
+    End Sub
+End Class
