@@ -5,15 +5,18 @@ Imports DataPLAN.Forms.Options
 Public MustInherit Class ArchiveTestData
     Inherits TestData
 
-    Private m_Archive As String
-    Private m_BackupPath As String
-    Private m_Frequency As BackUp.FrequencyType
+    Private Shared ReadOnly Settings As String() = {"archiveCurrent", "BackupPath", "BackupFrequecyType"}
+    Private ReadOnly m_Saved As New Dictionary(Of String, Object)
+
+    Private Shared Function ProgramKey() As Microsoft.Win32.RegistryKey
+        Return Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
+    End Function
 
     <SetUp>
     Public Sub CreateArchives()
-        m_Archive = DataPLAN.Common.Configuration.archiveCurrent
-        m_BackupPath = DataPLAN.Common.Configuration.BackupPath
-        m_Frequency = DataPLAN.Common.Configuration.BackupFrequecyType
+        For Each name As String In Settings
+            m_Saved(name) = ProgramKey.GetValue(name)
+        Next
         DataPLAN.Common.Configuration.BackupPath = IO.Path.Combine(Folder, "Backup")
         DataPLAN.Common.Configuration.BackupFrequecyType = BackUp.FrequencyType.None
         SignInAdmin()
@@ -23,9 +26,10 @@ Public MustInherit Class ArchiveTestData
 
     <TearDown>
     Public Sub PutSettingsBack()
-        DataPLAN.Common.Configuration.archiveCurrent = If(m_Archive, String.Empty)
-        DataPLAN.Common.Configuration.BackupPath = m_BackupPath
-        DataPLAN.Common.Configuration.BackupFrequecyType = m_Frequency
+        ' A value that was not there is removed, so that no test folder stays the program's setting.
+        For Each name As String In Settings
+            If m_Saved(name) Is Nothing Then ProgramKey.DeleteValue(name, False) Else ProgramKey.SetValue(name, m_Saved(name))
+        Next
     End Sub
 
     ''' <summary>
