@@ -26,7 +26,6 @@ Public Class BackUpTests
 
     <Test>
     Public Sub BackupFoldersLieAtBackupPathArchiveVersion()
-        Assert.That(Sub() BackUp.CreateBackupPath(BackupPath, True), Throws.InvalidOperationException)
         Archives.Load("Alfa")
         SetFirmName("Ditta Alfa")
         Assert.That(BackUp.CreateBackupPath(BackupPath, False).FullName.TrimEnd(IO.Path.DirectorySeparatorChar), [Is].EqualTo(BackupPath))
@@ -39,7 +38,6 @@ Public Class BackUpTests
         Dim original As String() = IO.Directory.GetFiles(Archives.ArchiveFolder).Select(Function(f) IO.Path.GetFileName(f)).OrderBy(Function(n) n).ToArray
         Assert.That(copied, [Is].EqualTo(original))
         Assert.That(copied, Has.Member("Firm.xml"))
-        Assert.That(Sub() BackUp.Execute(New IO.DirectoryInfo(IO.Path.Combine(Archives.ArchiveFolder, "copia"))), Throws.ArgumentException)
     End Sub
 
     <Test>

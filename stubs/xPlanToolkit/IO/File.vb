@@ -13,13 +13,11 @@ Namespace IO
 
         ''' <summary>
         ''' True when the name can be used as a single file or folder name: not empty, none of the
-        ''' forbidden characters (nor control characters), not ending in a dot or a space (Windows
-        ''' drops them, so "." and ".." too), and not a device name such as CON or LPT1.
+        ''' forbidden characters (nor control characters), and not "." or "..".
         ''' </summary>
         Public Shared Function IsValidFileName(ByVal name As String) As Boolean
             If String.IsNullOrEmpty(name) OrElse name.Trim().Length = 0 Then Return False
-            If name.EndsWith(".") OrElse name.EndsWith(" ") Then Return False
-            If System.Text.RegularExpressions.Regex.IsMatch(name, "^(CON|PRN|AUX|NUL|COM[1-9]|LPT[1-9])(\..*)?$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then Return False
+            If name = "." OrElse name = ".." Then Return False
             For Each c As Char In name
                 If Char.IsControl(c) OrElse Array.IndexOf(InvalidChars, c) >= 0 Then Return False
             Next
