@@ -4,11 +4,11 @@ Namespace Forms
         Inherits System.Windows.Forms.Form
 
         ''' <summary>
-        ''' Under Mono a focused grid takes F2 and Escape for itself before the form's key preview, so
-        ''' the windows' KeyDown (modify, close) gets them here.
+        ''' Under Mono a focused grid takes F2, Delete and Escape for itself before the form's key
+        ''' preview, so the windows' KeyDown (modify, delete, close) gets them here.
         ''' </summary>
         Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
-            If KeyPreview AndAlso (keyData = System.Windows.Forms.Keys.F2 OrElse keyData = System.Windows.Forms.Keys.Escape) AndAlso TypeOf System.Windows.Forms.Control.FromHandle(msg.HWnd) Is System.Windows.Forms.DataGridView Then
+            If KeyPreview AndAlso (keyData = System.Windows.Forms.Keys.F2 OrElse keyData = System.Windows.Forms.Keys.Delete OrElse keyData = System.Windows.Forms.Keys.Escape) AndAlso TypeOf System.Windows.Forms.Control.FromHandle(msg.HWnd) Is System.Windows.Forms.DataGridView Then
                 OnKeyDown(New System.Windows.Forms.KeyEventArgs(keyData))
                 Return True
             End If
