@@ -5,7 +5,7 @@ Namespace Data
 
         Public Sub New()
             DataSetName = "Setting"
-            Tables.AddRange(New DataTable() {New FeatureDataTable, New Feature_TypeDataTable, New Feature_List_ValueDataTable, New Quick_BarDataTable, New BankDataTable})
+            Tables.AddRange(New DataTable() {New FeatureDataTable, New Feature_TypeDataTable, New Feature_List_ValueDataTable, New Quick_BarDataTable})
         End Sub
 
         Public ReadOnly Property Feature() As FeatureDataTable
@@ -23,12 +23,6 @@ Namespace Data
         Public ReadOnly Property Quick_Bar() As Quick_BarDataTable
             Get
                 Return Tables("Quick_Bar")
-            End Get
-        End Property
-
-        Public ReadOnly Property Bank() As BankDataTable
-            Get
-                Return Tables("Bank")
             End Get
         End Property
 
