@@ -294,6 +294,7 @@ Partial Class frmSecurityUserAction
         Me.Controls.Add(Me.cmbHistoryDateFrom)
         Me.Controls.Add(Me.cmbSecurityUser)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.KeyPreview = True
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "frmSecurityUserAction"

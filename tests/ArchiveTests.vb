@@ -1,50 +1,23 @@
 Imports DataPLAN_SDK.Rules
 Imports DataPLAN.Forms.Options
 
-''' <summary>A fresh server with the archives Alfa and Beta; the program's archive and backup settings are put back after.</summary>
+''' <summary>A fresh server with the archives Alfa and Beta, and its backup folder.</summary>
 Public MustInherit Class ArchiveTestData
     Inherits TestData
 
-    Private Shared ReadOnly Settings As String() = {"archiveCurrent", "BackupPath", "BackupFrequecyType"}
-    Private ReadOnly m_Saved As New Dictionary(Of String, Object)
-
-    Private Shared Function ProgramKey() As Microsoft.Win32.RegistryKey
-        Return Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
-    End Function
-
     <SetUp>
     Public Sub CreateArchives()
-        For Each name As String In Settings
-            m_Saved(name) = ProgramKey.GetValue(name)
-        Next
         DataPLAN.Common.Configuration.BackupPath = IO.Path.Combine(Folder, "Backup")
-        DataPLAN.Common.Configuration.BackupFrequecyType = BackUp.FrequencyType.None
         SignInAdmin()
         Archives.Create("Alfa")
         Archives.Create("Beta")
     End Sub
 
-    <TearDown>
-    Public Sub PutSettingsBack()
-        ' A value that was not there is removed, so that no test folder stays the program's setting.
-        For Each name As String In Settings
-            If m_Saved(name) Is Nothing Then ProgramKey.DeleteValue(name, False) Else ProgramKey.SetValue(name, m_Saved(name))
-        Next
-    End Sub
-
-    ''' <summary>
-    ''' Shows the menu, whose Load runs Init, and waits for its background loads (trash and
-    ''' deadlines) to have set their tree nodes, which they could not do on a closed menu.
-    ''' </summary>
+    ''' <summary>Shows the menu, whose Load runs Init, and waits for its background loads.</summary>
     Protected Shared Function OpenMenu() As DataPLAN.Forms.frmMenuCompact
         Dim menu As New DataPLAN.Forms.frmMenuCompact
         menu.Show()
-        Dim tree As TreeView = Dialogs.Member(menu, "tvMenu")
-        Dim limit As Date = Now.AddSeconds(20)
-        Do While tree.Nodes.Cast(Of TreeNode).Any(Function(n) n.Text = "Caricamento in corso...") AndAlso Now < limit
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
+        Dialogs.WaitForMenu(menu)
         Return menu
     End Function
 

@@ -48,7 +48,8 @@ Public NotInheritable Class Dialogs
             If f.Modal AndAlso f.Visible AndAlso f.IsHandleCreated AndAlso Not m_Handled.Contains(f) Then
                 m_Handled.Add(f)
                 Dim message As FieldInfo = f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                Seen.Add(f.Text & " | " & If(message Is Nothing, String.Empty, CStr(message.GetValue(f))))
+                ' A message box keeps its text in a field, an input box in its labels.
+                Seen.Add(f.Text & " | " & If(message Is Nothing, String.Join(" ", f.Controls.OfType(Of Label).Select(Function(l) l.Text)), CStr(message.GetValue(f))))
                 If m_Answers.Count = 0 Then Unanswered.Add(Seen.Last)
                 Dim act As Action(Of Form) = If(m_Answers.Count > 0, m_Answers.Dequeue(), Answer(DialogResult.Cancel))
                 ' Run after this tick: the timer does not tick again inside its own handler, and
@@ -58,6 +59,27 @@ Public NotInheritable Class Dialogs
             End If
         Next
     End Sub
+
+    ''' <summary>
+    ''' Waits for the menu's background loads (alerts and trash) to have set their tree nodes, which
+    ''' they could not do on a closed menu.
+    ''' </summary>
+    Public Shared Sub WaitForMenu(ByVal menu As Form)
+        Dim tree As TreeView = Member(menu, "tvMenu")
+        Dim limit As Date = Now.AddSeconds(20)
+        Do While tree.Nodes.Cast(Of TreeNode).Any(Function(n) n.Text = "Caricamento in corso...") AndAlso Now < limit
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+
+    ''' <summary>Acts on the menu once its background loads are done.</summary>
+    Public Shared Function OnMenu(ByVal act As Action(Of Form)) As Action(Of Form)
+        Return Sub(f)
+                   WaitForMenu(f)
+                   act(f)
+               End Sub
+    End Function
 
     ''' <summary>Reads a member (field or property, of any access) of the object by name.</summary>
     Public Shared Function Member(ByVal obj As Object, ByVal name As String) As Object

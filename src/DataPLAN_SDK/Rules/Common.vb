@@ -47,9 +47,14 @@ Namespace Rules.Common
             Return ds.Tables(0)
         End Function
 
-        ''' <summary>Opens the record's single-record form, frm(Table)_Single, modally.</summary>
+        ''' <summary>Opens the record's single-record form, frm(Table)_Single, modally; a bank in the bank window's input box.</summary>
         Public Sub EntityModify(ByVal entityName As String, ByVal subEntityType As Integer, ByVal id As Long)
             Dim formName As String = "frm" & TableName(entityName, subEntityType) & "_Single"
+            ' Banks have no such form: a bank is modified as the bank window does it.
+            If subEntityType = SubEntity.Bank Then
+                Forms.Options.Bank.frmDataPLAN_Bank.Modify(id, RecordName(ReadRecords(entityName, subEntityType).Select("Id=" & id)(0)))
+                Exit Sub
+            End If
             For Each asm As Reflection.Assembly In AppDomain.CurrentDomain.GetAssemblies()
                 Dim types() As Type
                 Try

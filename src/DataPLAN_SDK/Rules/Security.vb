@@ -205,8 +205,8 @@ Namespace Rules.Security
 
         Public Sub SetLicense(ByVal entityName As String, ByVal number As String)
             Dim stored As Data.Security.Security_EntityDataTable = Read(New Data.Security.Security_EntityDataTable, Common.Folder)
-            stored.Select(stored.NameColumn.Caption & "='" & Replace(entityName, "'", "''") & "'").ToList.ForEach(Sub(r) r.Delete())
-            stored.Rows.Add(entityName, String.Empty, number)
+            Dim rows() As DataRow = stored.Select(stored.NameColumn.Caption & "='" & Replace(entityName, "'", "''") & "'")
+            If rows.Length = 0 Then stored.Rows.Add(entityName, String.Empty, number) Else rows(0)("License") = number
             Write(stored, Common.Folder)
         End Sub
 

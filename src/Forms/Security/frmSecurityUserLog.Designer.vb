@@ -206,6 +206,7 @@ Partial Class frmSecurityUserLog
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.DGW)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.KeyPreview = True
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "frmSecurityUserLog"

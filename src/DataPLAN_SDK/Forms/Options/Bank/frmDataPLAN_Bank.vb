@@ -69,15 +69,19 @@ Namespace Forms.Options.Bank
                     Dialog.Show("Nessuna riga selezionata", "Si sono verificati i seguenti errori:", MessageBoxButtons.OK, Dialog.Icon.Error)
                     Return
                 End If
-                Dim name As String = InputBox("Modifica la banca:", "Modifica valore...", CStr(DGW.SelectedRows(0).Cells(1).Value))
-                If name <> String.Empty Then
-                    Rules.Setting.Bank.Modify(name, CLng(DGW.SelectedRows(0).Cells(0).Value))
-                    Fill()
-                End If
+                If Modify(CLng(DGW.SelectedRows(0).Cells(0).Value), CStr(DGW.SelectedRows(0).Cells(1).Value)) Then Fill()
             Catch ex As Exception
                 Dialog.Show(ex)
             End Try
         End Sub
+
+        ''' <summary>Asks the bank's new name in the input box and stores it; False when none is given.</summary>
+        Friend Shared Function Modify(ByVal id As Long, ByVal name As String) As Boolean
+            name = InputBox("Modifica la banca:", "Modifica valore...", name)
+            If name = String.Empty Then Return False
+            Rules.Setting.Bank.Modify(name, id)
+            Return True
+        End Function
 
         Private Sub btnDelete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDelete.Click
             Try

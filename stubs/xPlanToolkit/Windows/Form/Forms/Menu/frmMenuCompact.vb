@@ -198,12 +198,20 @@ Namespace Windows.Form.Forms.Menu
 #End Region
 
         ''' <summary>
-        ''' Shows the form beside the menu, not modally, owned by the menu; maximized when asked.
+        ''' Shows the form modally, owned by the menu; maximized when asked. Under Mono a window
+        ''' shown non-modally over the modal menu loses the keyboard after a message box.
         ''' </summary>
         Public Sub OpenForm(ByVal form As System.Windows.Forms.Form, ByVal maximized As Boolean)
             If form Is Nothing Then Return
             If maximized Then form.WindowState = FormWindowState.Maximized
-            form.Show(Me)
+            form.ShowDialog(Me)
+            form.Dispose()
+        End Sub
+
+        ''' <summary>Closing the window by its close box quits the program: the menu ends with OK, unless a result was set.</summary>
+        Protected Overrides Sub OnFormClosing(ByVal e As FormClosingEventArgs)
+            If e.CloseReason = CloseReason.UserClosing AndAlso (DialogResult = DialogResult.None OrElse DialogResult = DialogResult.Cancel) Then DialogResult = DialogResult.OK
+            MyBase.OnFormClosing(e)
         End Sub
 
         ''' <summary>
