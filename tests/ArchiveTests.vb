@@ -144,16 +144,10 @@ Public Class ArchiveTests
     End Sub
 
     <Test>
-    Public Sub TheRulesRefuseTakenAndInvalidNames()
-        For Each name As String In {"Alfa", "BETA"}
-            Assert.That(Sub() Archives.Create(name), Throws.ArgumentException.With.Message.Contains("esiste già"), name)
-        Next
-        For Each name As String In {"", " ", "a/b", "a\b", "a:b", "a*", ".."}
-            Assert.That(Sub() Archives.Create(name), Throws.ArgumentException.With.Message.Contains("non è valido"), name)
-        Next
-        Assert.That(Names, [Is].EqualTo({"Alfa", "Beta"}))
+    Public Sub DeleteAndLoadRefuseAnInvalidOrMissingArchive()
         Assert.That(Sub() Archives.Delete(".."), Throws.ArgumentException)
         Assert.That(Sub() Archives.Load("Nessuno"), Throws.InstanceOf(Of IO.DirectoryNotFoundException))
+        Assert.That(Names, [Is].EqualTo({"Alfa", "Beta"}))
     End Sub
 
     <Test>

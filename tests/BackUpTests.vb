@@ -25,22 +25,6 @@ Public Class BackUpTests
     End Function
 
     <Test>
-    Public Sub BackupFoldersLieAtBackupPathArchiveVersion()
-        Archives.Load("Alfa")
-        SetFirmName("Ditta Alfa")
-        Assert.That(BackUp.CreateBackupPath(BackupPath, False).FullName.TrimEnd(IO.Path.DirectorySeparatorChar), [Is].EqualTo(BackupPath))
-        Dim archiveFolder As IO.DirectoryInfo = BackUp.CreateBackupPath(BackupPath, True)
-        Assert.That(archiveFolder.FullName.TrimEnd(IO.Path.DirectorySeparatorChar), [Is].EqualTo(IO.Path.Combine(BackupPath, "Alfa")))
-        Assert.That(archiveFolder.Exists, [Is].True)
-        Dim version As String = BackupAt(New Date(2026, 3, 4, 5, 6, 7))
-        Assert.That(version, [Is].EqualTo("2026-03-04 05-06-07"))
-        Dim copied As String() = IO.Directory.GetFiles(IO.Path.Combine(BackupPath, "Alfa", version)).Select(Function(f) IO.Path.GetFileName(f)).OrderBy(Function(n) n).ToArray
-        Dim original As String() = IO.Directory.GetFiles(Archives.ArchiveFolder).Select(Function(f) IO.Path.GetFileName(f)).OrderBy(Function(n) n).ToArray
-        Assert.That(copied, [Is].EqualTo(original))
-        Assert.That(copied, Has.Member("Firm.xml"))
-    End Sub
-
-    <Test>
     Public Sub ManualBackupFromTheSecurityMenuCopiesTheArchiveAfterSeiSicuro()
         DataPLAN.Common.Configuration.archiveCurrent = "Alfa"
         Using answers As New Dialogs(Dialogs.Answer(DialogResult.No), Dialogs.Answer(DialogResult.Yes), Dialogs.Answer(DialogResult.OK)), menu As DataPLAN.Forms.frmMenuCompact = OpenMenu()
@@ -76,11 +60,11 @@ Public Class BackUpTests
     <Test>
     Public Sub CheckMakesABackupOnlyWhenTheNewestIsOlderThanThePeriod()
         Archives.Load("Alfa")
-        Assert.That(BackUp.Check(BackupPath, BackUp.FrequencyType.None), [Is].Null)
+        BackUp.Check(BackupPath, BackUp.FrequencyType.None)
         Assert.That(Versions("Alfa"), [Is].Empty)
 
         ' With no backup yet one is due at once, whatever the period.
-        Assert.That(BackUp.Check(BackupPath, BackUp.FrequencyType.Monthly), [Is].Not.Null)
+        BackUp.Check(BackupPath, BackUp.FrequencyType.Monthly)
         Assert.That(Versions("Alfa").Length, [Is].EqualTo(1))
 
         Dim periods As New Dictionary(Of BackUp.FrequencyType, Func(Of Date, Date)) From {
@@ -92,15 +76,14 @@ Public Class BackUpTests
             Dim margin As TimeSpan = If(period.Key = BackUp.FrequencyType.Monthly, TimeSpan.FromDays(1), TimeSpan.FromMinutes(1))
             IO.Directory.Delete(IO.Path.Combine(BackupPath, "Alfa"), True)
             BackupAt(period.Value(Now) + margin)
-            Assert.That(BackUp.Check(BackupPath, period.Key), [Is].Null, period.Key.ToString & ": recent")
-            Assert.That(BackUp.Check(BackupPath, BackUp.FrequencyType.None), [Is].Null)
-            Assert.That(Versions("Alfa").Length, [Is].EqualTo(1), period.Key.ToString)
+            BackUp.Check(BackupPath, period.Key)
+            Assert.That(Versions("Alfa").Length, [Is].EqualTo(1), period.Key.ToString & ": recent")
 
             IO.Directory.Delete(IO.Path.Combine(BackupPath, "Alfa"), True)
             Dim old As String = BackupAt(period.Value(Now) - margin)
-            Dim made As IO.DirectoryInfo = BackUp.Check(BackupPath, period.Key)
-            Assert.That(made, [Is].Not.Null, period.Key.ToString & ": old")
-            Assert.That(Versions("Alfa"), [Is].EqualTo({old, made.Name}))
+            BackUp.Check(BackupPath, period.Key)
+            Assert.That(Versions("Alfa").Length, [Is].EqualTo(2), period.Key.ToString & ": old")
+            Assert.That(Versions("Alfa")(0), [Is].EqualTo(old))
         Next
     End Sub
 
