@@ -3,6 +3,7 @@ Namespace Controls
     Public Class ToolStrip
         Inherits System.Windows.Forms.ToolStrip
 
+        ' Required: the base's New() and New(ParamArray items) can both be called with no arguments.
         Public Sub New()
             MyBase.New()
         End Sub

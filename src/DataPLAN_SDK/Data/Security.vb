@@ -16,7 +16,7 @@ Namespace Data
 
         Public Sub New()
             DataSetName = "Security"
-            Tables.AddRange(New DataTable() {New Security_UserDataTable, New Security_UserLogDataTable, New Security_UserPermitionDataTable, New Security_EntityDataTable, New PermitionTypeDataTable, New Security_UserActionDataTable})
+            Tables.AddRange(New DataTable() {New Security_UserDataTable, New Security_UserLogDataTable, New Security_UserPermitionDataTable, New Security_UserActionDataTable})
         End Sub
 
         Public ReadOnly Property Security_User() As Security_UserDataTable

@@ -5,7 +5,7 @@ Namespace Data
 
         Public Sub New()
             DataSetName = "Setting"
-            Tables.AddRange(New DataTable() {New FeatureDataTable, New Feature_TypeDataTable, New Feature_List_ValueDataTable, New Quick_BarDataTable})
+            Tables.AddRange(New DataTable() {New FeatureDataTable, New Feature_List_ValueDataTable, New Quick_BarDataTable})
         End Sub
 
         Public ReadOnly Property Feature() As FeatureDataTable

@@ -91,10 +91,10 @@ Namespace Rules
 
         ''' <summary>
         ''' Makes a backup of the current archive at path\archive\now when the newest one there is
-        ''' older than the frequency's period; returns its folder, or Nothing when none was due.
+        ''' older than the frequency's period.
         ''' </summary>
-        Public Function Check(ByVal path As String, ByVal frequency As FrequencyType) As IO.DirectoryInfo
-            If frequency = FrequencyType.None OrElse Not Archives.CheckArchive Then Return Nothing
+        Public Sub Check(ByVal path As String, ByVal frequency As FrequencyType)
+            If frequency = FrequencyType.None OrElse Not Archives.CheckArchive Then Return
             Dim root As IO.DirectoryInfo = CreateBackupPath(path, True)
             Dim newest As Date = Date.MinValue
             For Each version As IO.DirectoryInfo In root.GetDirectories()
@@ -108,10 +108,8 @@ Namespace Rules
                 Case Else : due = newest.AddMonths(1)
             End Select
             Dim start As Date = Now
-            If start < due Then Return Nothing
-            Dim folder As New IO.DirectoryInfo(IO.Path.Combine(root.FullName, start.ToString(VersionFormat, Globalization.CultureInfo.InvariantCulture)))
-            Execute(folder)
-            Return folder
-        End Function
+            If start < due Then Return
+            Execute(New IO.DirectoryInfo(IO.Path.Combine(root.FullName, start.ToString(VersionFormat, Globalization.CultureInfo.InvariantCulture))))
+        End Sub
     End Module
 End Namespace

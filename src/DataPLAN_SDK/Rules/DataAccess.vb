@@ -10,13 +10,6 @@ Namespace Rules.DataAccess
                 Dim ds As New DataSet
                 ds.Tables.Add(table)
                 ds.ReadXml(file, XmlReadMode.IgnoreSchema)
-                ' A value missing from the file reads as the column's default, where it has one.
-                For Each column As DataColumn In table.Columns
-                    If IsDBNull(column.DefaultValue) Then Continue For
-                    For Each row As DataRow In table.Rows
-                        If row.IsNull(column) Then row(column) = column.DefaultValue
-                    Next
-                Next
                 table.AcceptChanges()
             End If
             Return table

@@ -346,7 +346,6 @@ Partial Class frmOptions
         Me.Controls.Add(Me.cmbCharacterCasing)
         Me.Controls.Add(Me.Panel1)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
-        Me.KeyPreview = True
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "frmOptions"

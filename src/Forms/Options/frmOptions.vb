@@ -18,10 +18,6 @@ Public Class frmOptions
         Fill()
     End Sub
 
-    Private Sub frm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        If e.KeyCode = Keys.Escape Then Me.DialogResult = Windows.Forms.DialogResult.Cancel
-    End Sub
-
     Private Sub Fill()
         Try
             ' The firm and the quick bar belong to the open archive.

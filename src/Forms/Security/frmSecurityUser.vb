@@ -180,7 +180,7 @@ Public Class frmSecurityUser
             End If
 
             Dim frmModify As New frmSecurityUserAction(Id_User)
-            If TypeOf Me.Owner Is frmMenuCompact Then frmModify.Tag = Me.Owner
+            frmModify.Tag = Me.Owner
             frmModify.ShowDialog()
             frmModify = Nothing
         Catch ex As Exception

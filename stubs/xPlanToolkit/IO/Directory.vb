@@ -13,15 +13,7 @@ Namespace IO
         ''' over one fails.
         ''' </summary>
         Public Shared Sub Copy(ByVal source As String, ByVal target As String, ByVal overwrite As Boolean)
-            Dim sourceDir As New System.IO.DirectoryInfo(source)
-            If Not sourceDir.Exists Then Throw New System.IO.DirectoryNotFoundException("Cartella non trovata: " & source)
-            System.IO.Directory.CreateDirectory(target)
-            For Each f As System.IO.FileInfo In sourceDir.GetFiles()
-                f.CopyTo(System.IO.Path.Combine(target, f.Name), overwrite)
-            Next
-            For Each d As System.IO.DirectoryInfo In sourceDir.GetDirectories()
-                Copy(d.FullName, System.IO.Path.Combine(target, d.Name), overwrite)
-            Next
+            Microsoft.VisualBasic.FileIO.FileSystem.CopyDirectory(source, target, overwrite)
         End Sub
     End Class
 

@@ -10,18 +10,13 @@ Namespace Windows.ControlUtility
         End Sub
 
         ''' <summary>
-        ''' Selects the item whose value (the ValueMember of a bound combo, else the item itself)
-        ''' reads as the given text. The selection is left as it is when no item matches.
+        ''' Selects the item of the bound combo whose value (its ValueMember) reads as the given
+        ''' text. The selection is left as it is when no item matches.
         ''' </summary>
         Public Shared Sub FindByValue(ByVal combo As System.Windows.Forms.ComboBox, ByVal value As String)
             For i As Integer = 0 To combo.Items.Count - 1
                 Dim item As Object = combo.Items(i)
-                Dim itemValue As Object = item
-                If Not String.IsNullOrEmpty(combo.ValueMember) Then
-                    Dim prop As PropertyDescriptor = TypeDescriptor.GetProperties(item).Find(combo.ValueMember, True)
-                    If prop IsNot Nothing Then itemValue = prop.GetValue(item)
-                End If
-                If itemValue IsNot Nothing AndAlso Convert.ToString(itemValue) = value Then
+                If Convert.ToString(TypeDescriptor.GetProperties(item).Find(combo.ValueMember, True).GetValue(item)) = value Then
                     combo.SelectedIndex = i
                     Exit Sub
                 End If

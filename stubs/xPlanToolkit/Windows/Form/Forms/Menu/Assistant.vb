@@ -29,8 +29,6 @@ Namespace Windows.Form.Forms.Menu
         ''' <summary>True while the properties set the controls, so no change event is raised.</summary>
         Private m_setting As Boolean
 
-        Private Delegate Sub NotifyCallback(ByVal text As String)
-
         Public Sub New()
             Me.BackColor = Color.FromArgb(235, 240, 248)
             Me.Padding = New Padding(6)
@@ -94,15 +92,8 @@ Namespace Windows.Form.Forms.Menu
             Me.Controls.Add(pnlSpeech)
         End Sub
 
-        ''' <summary>
-        ''' Shows the notice and adds it, with the time, at the end of the log. May be called from
-        ''' any thread.
-        ''' </summary>
+        ''' <summary>Shows the notice and adds it, with the time, at the end of the log.</summary>
         Public Sub Add_Notify(ByVal text As String)
-            If Me.InvokeRequired Then
-                Me.Invoke(New NotifyCallback(AddressOf Add_Notify), text)
-                Return
-            End If
             lblNotice.Text = text
             lstLog.Items.Add(Now.ToString("HH:mm:ss") & "  " & text)
             lstLog.TopIndex = lstLog.Items.Count - 1
