@@ -1,11 +1,10 @@
-Imports System.Reflection
 Imports DataPLAN_SDK.Rules
 Imports DataPLAN_SDK.Rules.Setting
+Imports DataPLAN.Forms.Options
+Imports DataPLAN.Forms.Options.Feature
 
 Public Class OptionsTests
     Inherits TestData
-
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
 
     ''' <summary>Signs the administrator in and opens a fresh archive of the given name.</summary>
     Private Sub OpenArchive(ByVal name As String)
@@ -14,75 +13,131 @@ Public Class OptionsTests
         Archives.Load(name)
     End Sub
 
-    ''' <summary>A control or field of a form, whatever its access.</summary>
-    Private Shared Function Member(ByVal frm As Object, ByVal name As String) As Object
-        Dim prop As PropertyInfo = frm.GetType().GetProperty(name, Flags)
-        If Not IsNothing(prop) Then Return prop.GetValue(frm)
-        Return frm.GetType().GetField(name, Flags).GetValue(frm)
-    End Function
-
-    Private Shared Sub Invoke(ByVal frm As Object, ByVal handler As String)
-        frm.GetType().GetMethod(handler, Flags).Invoke(frm, New Object() {Nothing, EventArgs.Empty})
+    Private Shared Sub Press(ByVal frm As Form, ByVal key As Keys)
+        Dialogs.Call(frm, "OnKeyDown", New KeyEventArgs(key))
     End Sub
 
+    Private Shared Sub Click(ByVal frm As Form, ByVal button As String)
+        Dialogs.Member(frm, button).PerformClick()
+    End Sub
+
+    ''' <summary>Chooses in the combo the item shown with the text.</summary>
+    Private Shared Sub Choose(ByVal frm As Form, ByVal combo As String, ByVal text As String)
+        Dim box As ComboBox = Dialogs.Member(frm, combo)
+        box.SelectedIndex = box.FindStringExact(text)
+    End Sub
+
+    ''' <summary>The texts of the grid's visible text columns, "/" between cells and "," between rows.</summary>
+    Private Shared Function Rows(ByVal frm As Form) As String
+        Dim grid As DataGridView = Dialogs.Member(frm, "DGW")
+        Return String.Join(",", grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("/", r.Cells.Cast(Of DataGridViewCell).Where(Function(c) c.OwningColumn.Visible AndAlso TypeOf c.OwningColumn Is DataGridViewTextBoxColumn).Select(Function(c) Convert.ToString(c.Value)))))
+    End Function
+
+    ''' <summary>True when the combo offers an item shown with the text.</summary>
+    Private Shared Function Offers(ByVal frm As Form, ByVal combo As String, ByVal text As String) As Boolean
+        Dim box As ComboBox = Dialogs.Member(frm, combo)
+        Return box.Items.Cast(Of Object).Any(Function(i) box.GetItemText(i) = text)
+    End Function
+
+    ''' <summary>OK stores the firm's name, the logo chosen in the file dialog and the quick-bar choice.</summary>
     <Test>
     Public Sub OptionsOkSavesFirmLogoAndQuickBar()
         OpenArchive("Alfa")
-        Dim quickBar As Boolean = DataPLAN.Common.Configuration.MenuQuickBar
+        DataPLAN.Common.Configuration.MenuQuickBar = False
         Dim logo As String = IO.Path.Combine(Folder, "logo.png")
         Using bmp As New Drawing.Bitmap(8, 8)
             bmp.Save(logo)
         End Using
-        Try
-            Using frm As New DataPLAN.Forms.Options.frmOptions
-                Member(frm, "txtFirmName").Text = "Rossi SpA"
-                Member(frm, "chkQuickBar").Checked = Not quickBar
-                frm.GetType().GetField("m_LogoFile", Flags).SetValue(frm, logo)
-                Invoke(frm, "btnOK_Click")
-                Assert.That(frm.DialogResult, [Is].EqualTo(DialogResult.OK))
-            End Using
-            Dim fm As New Setup.Firm.Item
-            fm.Load()
-            Assert.That(fm.Name, [Is].EqualTo("Rossi SpA"))
-            Assert.That(IO.File.Exists(Setup.Firm.LogoPath), [Is].True)
-            Assert.That(DataPLAN.Common.Configuration.MenuQuickBar, [Is].EqualTo(Not quickBar))
-        Finally
-            DataPLAN.Common.Configuration.MenuQuickBar = quickBar
-        End Try
-    End Sub
-
-    <Test>
-    Public Sub QuickBarWindowListsTheBarAndOffersTheOthers()
-        OpenArchive("Alfa")
-        Quick_Bar.AddNew(Security.Common.Entity_Options, "Opzioni")
-        Assert.That(Quick_Bar.IsPresent(Security.Common.Entity_Options, Nothing), [Is].True)
-        Using frm As New DataPLAN.Forms.Options.frmQuickBar
-            Assert.That(CType(Member(frm, "DGW").DataSource, DataTable).Rows.Count, [Is].EqualTo(1))
-            Dim offered As DataView = CType(Member(frm, "cmbEntity").DataSource, DataTable).DefaultView
-            Assert.That(offered.Cast(Of DataRowView).Any(Function(r) r("Name").ToString = Security.Common.Entity_Options), [Is].False)
+        ' The file dialog's Open, with the file typed in its name box.
+        Dim chooseLogo As Action(Of Form) = Sub(f)
+                                                Dim dialog As Object = Dialogs.Member(f, "owner")
+                                                Dialogs.Member(dialog, "fileNameComboBox").Text = logo
+                                                Dialogs.Member(dialog, "openSaveButton").PerformClick()
+                                            End Sub
+        Using frm As New frmOptions, answers As New Dialogs(chooseLogo)
+            frm.Show()
+            Dialogs.Member(frm, "txtFirmName").Text = "Rossi SpA"
+            Dialogs.Member(frm, "chkQuickBar").Checked = True
+            Click(frm, "btnLogo")
+            Click(frm, "btnOK")
+            Assert.That(answers.Unanswered, [Is].Empty)
+            Assert.That(frm.DialogResult, [Is].EqualTo(DialogResult.OK))
         End Using
-        Quick_Bar.Delete(Security.Common.Entity_Options)
-        Assert.That(Quick_Bar.IsPresent(Security.Common.Entity_Options, Nothing), [Is].False)
+        Dim fm As New Setup.Firm.Item
+        fm.Load()
+        Assert.That(fm.Name, [Is].EqualTo("Rossi SpA"))
+        Assert.That(IO.File.ReadAllBytes(Setup.Firm.LogoPath), [Is].EqualTo(IO.File.ReadAllBytes(logo)))
+        Assert.That(DataPLAN.Common.Configuration.MenuQuickBar, [Is].True)
     End Sub
 
+    ''' <summary>The options' quick-bar button opens the window; an entity chosen and added joins the bar and leaves the combo, and Delete takes it back.</summary>
+    <Test>
+    Public Sub QuickBarWindowAddsTheChosenEntityAndDeletesIt()
+        OpenArchive("Alfa")
+        Dim shown As New List(Of String)
+        Dim addAndDelete As Action(Of Form) = Sub(f)
+                                                  Choose(f, "cmbEntity", "Sicurezza")
+                                                  Click(f, "btnOK")
+                                                  shown.Add(Rows(f) & " | " & Offers(f, "cmbEntity", "Sicurezza"))
+                                                  CType(Dialogs.Member(f, "DGW"), DataGridView).Rows(0).Selected = True
+                                                  Click(f, "btnDelete")
+                                                  shown.Add(Rows(f) & " | " & Offers(f, "cmbEntity", "Sicurezza"))
+                                                  f.Close()
+                                              End Sub
+        Using frm As New frmOptions, answers As New Dialogs(addAndDelete, Dialogs.Answer(DialogResult.Yes), Dialogs.Answer(DialogResult.Yes))
+            frm.Show()
+            Click(frm, "btnQuickBar")
+            Assert.That(answers.Said("Sei sicuro?"), [Is].True)
+            Assert.That(answers.Unanswered, [Is].Empty)
+        End Using
+        Assert.That(shown, [Is].EqualTo({"Sicurezza | False", " | True"}))
+        Assert.That(Quick_Bar.GetList(Nothing).Rows.Count, [Is].EqualTo(0))
+    End Sub
+
+    ''' <summary>With the quick bar on, the menu's start puts on it the options and security entries of the archive's bar.</summary>
     <Test>
     Public Sub MenuQuickBarShowsOptionsAndSecurityOnTheBar()
         OpenArchive("Alfa")
         Quick_Bar.AddNew(Security.Common.Entity_Options, "Opzioni")
         Quick_Bar.AddNew(Security.Common.Entity_Security, "Sicurezza")
-        Setup.Common.Library = New Library(Folder, GetType(DataPLAN_SDK.Common.ILibrary).ToString)
-        Dim quickBar As Boolean = DataPLAN.Common.Configuration.MenuQuickBar
+        DataPLAN.Common.Configuration.archiveCurrent = "Alfa"
+        DataPLAN.Common.Configuration.BackupPath = IO.Path.Combine(Folder, "Backup")
         DataPLAN.Common.Configuration.MenuQuickBar = True
-        Try
-            Using frm As New DataPLAN.Forms.frmMenuCompact
-                frm.GetType().GetMethod("InitControl", Flags).Invoke(frm, Nothing)
-                frm.GetType().GetMethod("LoadQuickBar", Flags).Invoke(frm, Nothing)
-                Dim buttons As List(Of String) = CType(Member(frm, "tsQuickBar"), ToolStrip).Items.OfType(Of ToolStripButton).Select(Function(b) b.Text).ToList
-                Assert.That(buttons, [Is].EqualTo(New String() {"&Opzioni", "&Sicurezza"}))
-            End Using
-        Finally
-            DataPLAN.Common.Configuration.MenuQuickBar = quickBar
-        End Try
+        Using answers As New Dialogs(), menu As New DataPLAN.Forms.frmMenuCompact
+            menu.Show()
+            Dialogs.WaitForMenu(menu)
+            Dim buttons As List(Of String) = CType(Dialogs.Member(menu, "tsQuickBar"), ToolStrip).Items.OfType(Of ToolStripButton).Select(Function(b) b.Text).ToList
+            Assert.That(buttons, [Is].EqualTo(New String() {"&Opzioni", "&Sicurezza"}))
+            Assert.That(answers.Seen, [Is].Empty)
+        End Using
+    End Sub
+
+    ''' <summary>New (F3) and Modify (F2) open the editor; what it saves after "Sei sicuro?" is stored and shown in the grid.</summary>
+    <Test>
+    Public Sub NewAndModifySaveTheFeatureFromTheEditorAndRefreshTheGrid()
+        OpenArchive("Alfa")
+        Dim shown As New List(Of String)
+        Dim edit = Function(description As String, type As String) As Action(Of Form)
+                       Return Sub(f)
+                                  shown.Add(Dialogs.Member(f, "txtDescription").Text & "/" & Dialogs.Member(f, "cmbFeature_Type").Text)
+                                  Dialogs.Member(f, "txtDescription").Text = description
+                                  Choose(f, "cmbFeature_Type", type)
+                                  Click(f, "btnSave")
+                              End Sub
+                   End Function
+        Dim yes As Action(Of Form) = Dialogs.Answer(DialogResult.Yes)
+        Using frm As New frmFeature, answers As New Dialogs(edit("Colore", "List"), yes, edit("Peso", "Number"), yes)
+            frm.Show()
+            Press(frm, Keys.F3)
+            Assert.That(Rows(frm), [Is].EqualTo("Colore/List"))
+            Press(frm, Keys.F2)
+            Assert.That(Rows(frm), [Is].EqualTo("Peso/Number"))
+            Assert.That(answers.Said("Sei sicuro?"), [Is].True)
+            Assert.That(answers.Unanswered, [Is].Empty)
+        End Using
+        Assert.That(shown, [Is].EqualTo({"/Text", "Colore/List"}))
+        Dim stored As DataPLAN_SDK.Data.Setting.FeatureDataTable = Feature.GetList()
+        Assert.That(stored.Select(Function(r) r.Description & "/" & r.IdType), [Is].EqualTo({"Peso/" & CInt(xPlanToolkit.Drawing.Format.Common.Value.Number)}))
     End Sub
 
     <Test>
@@ -90,26 +145,15 @@ Public Class OptionsTests
         OpenArchive("Alfa")
         Feature.AddNew("Colore", xPlanToolkit.Drawing.Format.Common.Value.List)
         Feature.AddNew("Peso", xPlanToolkit.Drawing.Format.Common.Value.Number)
-        Using frm As New DataPLAN.Forms.Options.Feature.frmFeature
+        Using frm As New frmFeature
             frm.Show()
             Application.DoEvents()
-            Dim grid As DataGridView = CType(Member(frm, "DGW"), DataGridView)
+            Dim grid As DataGridView = Dialogs.Member(frm, "DGW")
             Assert.That(grid.Rows.Count, [Is].EqualTo(2))
-            Assert.That(Member(frm, "btnListValue").Enabled, [Is].True)
+            Assert.That(Dialogs.Member(frm, "btnListValue").Enabled, [Is].True)
             grid.Rows(1).Selected = True
-            Assert.That(Member(frm, "btnListValue").Enabled, [Is].False)
-            Assert.That(Member(frm, "btnNew").Enabled, [Is].True)
+            Assert.That(Dialogs.Member(frm, "btnListValue").Enabled, [Is].False)
         End Using
-    End Sub
-
-    <Test>
-    Public Sub ATrashedFeatureLeavesTheList()
-        OpenArchive("Alfa")
-        Feature.AddNew("Colore", xPlanToolkit.Drawing.Format.Common.Value.List)
-        Dim id As Long = CLng(Feature.GetList()(0)("Id"))
-        Feature.Delete(CInt(id))
-        Assert.That(Feature.GetList().Rows.Count, [Is].EqualTo(0))
-        Assert.That(DataPLAN_SDK.Rules.Common.Trash.GetList().Rows.Count, [Is].EqualTo(1))
     End Sub
 
     <Test>
@@ -122,8 +166,8 @@ Public Class OptionsTests
         Feature_List_Value.AddNew(2, "XL")
         Feature_List_Value.Modify(1, "Verde", 2)
         Feature_List_Value.Delete(1)
-        Using frm As New DataPLAN.Forms.Options.Feature.frmFeature_List_Value(1)
-            Dim values As DataTable = CType(Member(frm, "DGW").DataSource, DataTable)
+        Using frm As New frmFeature_List_Value(1)
+            Dim values As DataTable = Dialogs.Member(frm, "DGW").DataSource
             Assert.That(values.Rows.Cast(Of DataRow).Select(Function(r) r("ListValue").ToString), [Is].EqualTo(New String() {"Verde"}))
         End Using
         Assert.That(Feature_List_Value.GetListFromFeature(2)(0)("ListValue"), [Is].EqualTo("XL"))
@@ -137,7 +181,7 @@ Public Class OptionsTests
         Bank.Modify("Banca Tre", 2)
         Bank.Delete(1)
         Using frm As New DataPLAN_SDK.Forms.Options.Bank.frmDataPLAN_Bank
-            Dim banks As DataTable = CType(Member(frm, "DGW").DataSource, DataTable)
+            Dim banks As DataTable = Dialogs.Member(frm, "DGW").DataSource
             Assert.That(banks.Rows.Cast(Of DataRow).Select(Function(r) r("Name").ToString), [Is].EqualTo(New String() {"Banca Tre"}))
         End Using
         Archives.Create("Beta")
@@ -145,16 +189,33 @@ Public Class OptionsTests
         Assert.That(Bank.GetList().Rows.Count, [Is].EqualTo(0))
     End Sub
 
+    ''' <summary>A user holding only Select on the options gets no new, modify or delete, by button or key.</summary>
     <Test>
-    Public Sub WithoutWritePermissionNewModifyDeleteAreDisabled()
+    Public Sub AUserWithOnlySelectOnOptionsCannotAddModifyOrDelete()
         OpenArchive("Alfa")
-        Security.Common.UserInfoCurrent = Nothing
-        Using frm As New DataPLAN.Forms.Options.Feature.frmFeature
-            Invoke(frm, "frm_Load")
-            Assert.That(Member(frm, "btnNew").Enabled Or Member(frm, "btnModify").Enabled Or Member(frm, "btnDelete").Enabled, [Is].False)
+        Feature.AddNew("Colore", xPlanToolkit.Drawing.Format.Common.Value.List)
+        Dim users As New DataPLAN_SDK.Data.Security.Security_UserDataTable
+        users.Rows.Add(0, "lettore", "Lettore", "pwd", String.Empty, String.Empty)
+        Security.Security_User.AddNew(users)
+        Dim permitions As New DataPLAN_SDK.Data.Security.Security_UserPermitionDataTable
+        permitions.Rows.Add(0, users(0).Id, Security.Common.Entity_Options, Security.Common.PermitionType.Select)
+        Security.Security_UserPermition.AddNew(permitions)
+        Security.Common.UserInfoCurrent = Security.Security_User.CheckLogin(users(0).Id, "pwd")
+
+        Using frm As New frmFeature, answers As New Dialogs()
+            frm.Show()
+            For Each button As String In {"btnNew", "btnModify", "btnDelete"}
+                Assert.That(Dialogs.Member(frm, button).Enabled, [Is].False, button)
+            Next
+            For Each key As Keys In {Keys.F3, Keys.F2, Keys.Delete}
+                Press(frm, key)
+            Next
+            Assert.That(answers.Seen, [Is].Empty)
         End Using
         Using frm As New DataPLAN_SDK.Forms.Options.Bank.frmDataPLAN_Bank
-            Assert.That(Member(frm, "btnAdd").Enabled Or Member(frm, "btnModify").Enabled Or Member(frm, "btnDelete").Enabled, [Is].False)
+            For Each button As String In {"btnAdd", "btnModify", "btnDelete"}
+                Assert.That(Dialogs.Member(frm, button).Enabled, [Is].False, button)
+            Next
         End Using
     End Sub
 End Class

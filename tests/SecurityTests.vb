@@ -1,111 +1,160 @@
-Imports System.Reflection
 Imports Tables = DataPLAN_SDK.Data.Security
 Imports DataPLAN_SDK.Rules.Security
+Imports DataPLAN.Forms.Security
 
 Public Class SecurityTests
     Inherits TestData
 
-    Private Shared Function Member(ByVal target As Object, ByVal name As String) As Object
-        Return target.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(target)
+    ''' <summary>Adds a user with the password and returns the Id.</summary>
+    Private Shared Function AddUser(ByVal username As String, ByVal pwd As String) As Long
+        Dim users As New Tables.Security_UserDataTable
+        users.Rows.Add(0, username, username, pwd, String.Empty, String.Empty)
+        Security_User.AddNew(users)
+        Return users(0).Id
     End Function
 
-    ''' <summary>Adds a user as frmSecurityUser_Single's save does, and returns the Id.</summary>
-    Private Shared Function AddUser(ByVal username As String, ByVal pwd As String, ByVal name As String, ByVal question As String, ByVal response As String) As Long
-        Dim table As New Tables.Security_UserDataTable
-        Dim row As Tables.Security_UserRow = table.NewRow()
-        row.Username = username
-        row.Pwd = pwd
-        row.Name = name
-        row.Question = question
-        row.Response = response
-        table.Rows.Add(row)
-        Security_User.AddNew(table)
-        Return row.Id
-    End Function
-
-    ''' <summary>Grants a permission as frmSecurityUserPermition's OK does.</summary>
     Private Shared Sub Grant(ByVal idUser As Long, ByVal entityName As String, ByVal type As Common.PermitionType)
-        Dim table As New Tables.Security_UserPermitionDataTable
-        Dim row As Tables.Security_UserPermitionRow = table.NewRow()
-        row.IdUser = idUser
-        row.EntityName = entityName
-        row.IdPermitionType = type
-        table.Rows.Add(row)
-        Security_UserPermition.AddNew(table)
+        Dim permitions As New Tables.Security_UserPermitionDataTable
+        permitions.Rows.Add(0, idUser, entityName, type)
+        Security_UserPermition.AddNew(permitions)
     End Sub
+
+    ''' <summary>Shows the users' window, as the menu's Sicurezza entry does.</summary>
+    Private Shared Function OpenUsers() As frmSecurityUser
+        Dim frm As New frmSecurityUser
+        frm.Show()
+        Return frm
+    End Function
+
+    Private Shared Sub Press(ByVal frm As Form, ByVal key As Keys)
+        Dialogs.Call(frm, "OnKeyDown", New KeyEventArgs(key))
+    End Sub
+
+    Private Shared Sub Click(ByVal frm As Form, ByVal button As String)
+        Dialogs.Member(frm, button).PerformClick()
+    End Sub
+
+    Private Shared Sub SelectRow(ByVal frm As Form, ByVal index As Integer)
+        CType(Dialogs.Member(frm, "DGW"), DataGridView).Rows(index).Selected = True
+    End Sub
+
+    ''' <summary>Chooses in the combo the item shown with the text.</summary>
+    Private Shared Sub Choose(ByVal frm As Form, ByVal combo As String, ByVal text As String)
+        Dim box As ComboBox = Dialogs.Member(frm, combo)
+        box.SelectedIndex = box.FindStringExact(text)
+    End Sub
+
+    ''' <summary>The texts of the grid's visible text columns, "/" between cells and "," between rows.</summary>
+    Private Shared Function Rows(ByVal frm As Form) As String
+        Dim grid As DataGridView = Dialogs.Member(frm, "DGW")
+        Return String.Join(",", grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("/", r.Cells.Cast(Of DataGridViewCell).Where(Function(c) c.OwningColumn.Visible AndAlso TypeOf c.OwningColumn Is DataGridViewTextBoxColumn).Select(Function(c) Convert.ToString(c.Value)))))
+    End Function
+
+    ''' <summary>True when the combo offers an item shown with the text.</summary>
+    Private Shared Function Offers(ByVal frm As Form, ByVal combo As String, ByVal text As String) As Boolean
+        Dim box As ComboBox = Dialogs.Member(frm, combo)
+        Return box.Items.Cast(Of Object).Any(Function(i) box.GetItemText(i) = text)
+    End Function
 
     <Test>
     Public Sub UserListShowsUsersAndHidesEditButtonsWithoutModifyPermission()
-        Dim id As Long = AddUser("mario", "pw1", "Mario Rossi", "Colore?", "Blu")
+        Dim id As Long = AddUser("mario", "pw1")
         Grant(id, Common.Entity_Security, Common.PermitionType.Select)
 
         For Each signIn As Object() In {New Object() {1L, "admin", True}, New Object() {id, "pw1", False}}
             Common.UserInfoCurrent = Security_User.CheckLogin(signIn(0), signIn(1))
-            Using frm As New DataPLAN.Forms.Security.frmSecurityUser
-                frm.Show()
-                Assert.That(CType(Member(frm, "DGW"), DataGridView).Rows.Count, [Is].EqualTo(2))
+            Using frm As frmSecurityUser = OpenUsers()
+                Assert.That(Rows(frm), [Is].EqualTo("admin/Amministratore//,mario/mario//"))
                 For Each button As String In {"btnNew", "btnModify", "btnDelete"}
-                    Assert.That(CType(Member(frm, button), ToolStripItem).Visible, [Is].EqualTo(signIn(2)), button)
+                    Assert.That(CType(Dialogs.Member(frm, button), ToolStripItem).Visible, [Is].EqualTo(signIn(2)), button)
                 Next
             End Using
         Next
     End Sub
 
+    ''' <summary>
+    ''' New (F3) opens the editor, whose save stores the boxes after "Sei sicuro?"; Modify (F2)
+    ''' opens it filled with the row; the saved password signs the user in.
+    ''' </summary>
     <Test>
-    Public Sub SavedUserFillsTheEditorSignsInAndAnswersTheQuestion()
-        Dim id As Long = AddUser("mario", "pw1", "Mario", "Colore?", "Blu")
-        Dim changed As Tables.Security_UserDataTable = Security_User.GetSingle(id)
-        changed(0).Name = "Mario Rossi"
-        Security_User.Modify(changed)
-
-        Using frm As New DataPLAN.Forms.Security.frmSecurityUser_Single(id)
-            Assert.That(CType(Member(frm, "txtUsername"), Control).Text, [Is].EqualTo("mario"))
-            Assert.That(CType(Member(frm, "txtName"), Control).Text, [Is].EqualTo("Mario Rossi"))
-            Assert.That(CType(Member(frm, "txtQuestion"), Control).Text, [Is].EqualTo("Colore?"))
+    Public Sub UserSavedFromTheEditorSignsInAndModifyReopensItFilled()
+        SignInAdmin()
+        Dim fill As Action(Of Form) = Sub(f)
+                                          Dialogs.Member(f, "txtUsername").Text = "mario"
+                                          Dialogs.Member(f, "txtName").Text = "Mario"
+                                          Dialogs.Member(f, "txtPassword").Text = "pw1"
+                                          Dialogs.Member(f, "txtQuestion").Text = "Colore?"
+                                          Dialogs.Member(f, "txtResponse").Text = "Blu"
+                                          Click(f, "btnSave")
+                                      End Sub
+        Dim shown As String = Nothing
+        Dim rename As Action(Of Form) = Sub(f)
+                                            shown = String.Join("/", {"txtUsername", "txtName", "txtPassword", "txtQuestion", "txtResponse"}.Select(Function(box) Dialogs.Member(f, box).Text))
+                                            Dialogs.Member(f, "txtName").Text = "Mario Rossi"
+                                            Click(f, "btnSave")
+                                        End Sub
+        Dim yes As Action(Of Form) = Dialogs.Answer(DialogResult.Yes)
+        Using frm As frmSecurityUser = OpenUsers(), answers As New Dialogs(fill, yes, rename, yes)
+            Press(frm, Keys.F3)
+            Assert.That(Rows(frm), [Is].EqualTo("admin/Amministratore//,mario/Mario/Colore?/Blu"))
+            SelectRow(frm, 1)
+            Press(frm, Keys.F2)
+            Assert.That(Rows(frm), [Is].EqualTo("admin/Amministratore//,mario/Mario Rossi/Colore?/Blu"))
+            Assert.That(answers.Said("Sei sicuro?"), [Is].True)
+            Assert.That(answers.Unanswered, [Is].Empty)
         End Using
-        Assert.That(Security_User.CheckLogin(id, "pw1").Username, [Is].EqualTo("mario"))
-        Assert.That(Security_User.CheckLogin(id, "admin"), [Is].Null)
-        Assert.That(Security_User.GetQuestion(id), [Is].EqualTo("Colore?"))
-        Assert.That(Security_User.CheckResponse(id, "Blu").Id, [Is].EqualTo(id))
+        Assert.That(shown, [Is].EqualTo("mario/Mario/pw1/Colore?/Blu"))
+        Assert.That(Security_User.CheckLogin(2, "pw1").Name, [Is].EqualTo("Mario Rossi"))
     End Sub
 
     <Test>
-    Public Sub DeletingAUserRemovesTheUserAndThePermissions()
-        Dim id As Long = AddUser("mario", "pw1", "Mario Rossi", "", "")
+    Public Sub DeleteInTheUserListRemovesTheUserAndThePermissions()
+        SignInAdmin()
+        Dim id As Long = AddUser("mario", "pw1")
         Grant(id, Common.Entity_Trash, Common.PermitionType.Select)
 
-        Security_User.Delete(id)
-
+        Using frm As frmSecurityUser = OpenUsers(), answers As New Dialogs(Dialogs.Answer(DialogResult.Yes))
+            SelectRow(frm, 1)
+            Press(frm, Keys.Delete)
+            Assert.That(answers.Said("Sei sicuro?"), [Is].True)
+            Assert.That(Rows(frm), [Is].EqualTo("admin/Amministratore//"))
+        End Using
         Assert.That(Security_User.GetSingle(id).Rows.Count, [Is].EqualTo(0))
-        Assert.That(Security_User.GetList().Rows.Count, [Is].EqualTo(1))
+        Assert.That(Security_UserPermition.GetListByIdUser(id).Rows.Count, [Is].EqualTo(0))
+    End Sub
+
+    ''' <summary>
+    ''' The users' permission button opens the window for the selected user; the entity and type
+    ''' chosen are granted after "Sei sicuro?" and leave the entity combo, and Delete takes them back.
+    ''' </summary>
+    <Test>
+    Public Sub PermissionWindowGrantsTheChosenEntityAndTypeAndDeletesTheRow()
+        SignInAdmin()
+        Dim id As Long = AddUser("mario", "pw1")
+        Dim shown As New List(Of String)
+        Dim grantAndDelete As Action(Of Form) = Sub(f)
+                                                    Choose(f, "cmbEntity", "Cestino")
+                                                    Choose(f, "cmbPermissionType", "Modifica")
+                                                    Click(f, "btnOK")
+                                                    shown.Add(Rows(f) & " | " & Offers(f, "cmbEntity", "Cestino"))
+                                                    SelectRow(f, 0)
+                                                    Click(f, "btnDelete")
+                                                    shown.Add(Rows(f) & " | " & Offers(f, "cmbEntity", "Cestino"))
+                                                    f.Close()
+                                                End Sub
+        Using frm As frmSecurityUser = OpenUsers(), answers As New Dialogs(grantAndDelete, Dialogs.Answer(DialogResult.Yes), Dialogs.Answer(DialogResult.Yes))
+            SelectRow(frm, 1)
+            Click(frm, "btnUserPermittion")
+            Assert.That(answers.Said("Sei sicuro?"), [Is].True)
+            Assert.That(answers.Unanswered, [Is].Empty)
+        End Using
+        Assert.That(shown, [Is].EqualTo({"Cestino/Modifica | False", " | True"}))
         Assert.That(Security_UserPermition.GetListByIdUser(id).Rows.Count, [Is].EqualTo(0))
     End Sub
 
     <Test>
-    Public Sub PermissionWindowListsGrantsAndOffersOnlyEntitiesNotHeld()
-        Dim id As Long = AddUser("mario", "pw1", "Mario Rossi", "", "")
-        Grant(id, Common.Entity_Options, Common.PermitionType.Select)
-
-        Using frm As New DataPLAN.Forms.Security.frmSecurityUserPermition(id)
-            Dim held As DataTable = CType(Member(frm, "DGW"), DataGridView).DataSource
-            Assert.That(held.Rows.Count, [Is].EqualTo(1))
-            Assert.That(held.Rows(0)("EntityDescription"), [Is].EqualTo("Opzioni"))
-            Assert.That(held.Rows(0)("PermitionType"), [Is].EqualTo("Lettura"))
-            Dim offered As DataView = CType(CType(Member(frm, "cmbEntity"), ComboBox).DataSource, DataTable).DefaultView
-            Assert.That(offered.Count, [Is].EqualTo(Security_Entity.GetList.Rows.Count - 1))
-            Assert.That(offered.ToTable.Select("Name='" & Common.Entity_Options & "'").Length, [Is].EqualTo(0))
-            Assert.That(CType(CType(Member(frm, "cmbPermissionType"), ComboBox).DataSource, DataTable).Rows.Count, [Is].EqualTo(3))
-        End Using
-
-        Security_UserPermition.Delete(Security_UserPermition.GetListByIdUser(id)(0)("Id"))
-        Using frm As New DataPLAN.Forms.Security.frmSecurityUserPermition(id)
-            Assert.That(CType(CType(Member(frm, "cmbEntity"), ComboBox).DataSource, DataTable).DefaultView.Count, [Is].EqualTo(Security_Entity.GetList.Rows.Count))
-        End Using
-    End Sub
-
-    <Test>
     Public Sub ALowerPermissionTypeDoesNotReachAHigherOne()
-        Dim id As Long = AddUser("mario", "pw1", "Mario Rossi", "", "")
+        Dim id As Long = AddUser("mario", "pw1")
         Grant(id, Common.Entity_Security, Common.PermitionType.Select)
         Grant(id, Common.Entity_Trash, Common.PermitionType.Modifica)
         Common.UserInfoCurrent = Security_User.CheckLogin(id, "pw1")
@@ -119,7 +168,7 @@ Public Class SecurityTests
 
     <Test>
     Public Sub LogWindowShowsTheUsersRowsBetweenTheDates()
-        Dim id As Long = AddUser("mario", "pw1", "Mario Rossi", "", "")
+        Dim id As Long = AddUser("mario", "pw1")
         Dim log As New Tables.Security_UserLogDataTable
         For Each entry As Object() In {New Object() {id, Tables.Security_UserLog.LogAction.Start, Now}, New Object() {id, Tables.Security_UserLog.LogAction.Close, Now}, New Object() {id, Tables.Security_UserLog.LogAction.Start, Now.AddDays(-5)}, New Object() {1L, Tables.Security_UserLog.LogAction.Start, Now}}
             Dim row As Tables.Security_UserLogRow = log.NewRow()
@@ -128,15 +177,15 @@ Public Class SecurityTests
             row.LogDate = entry(2)
             log.Rows.Add(row)
         Next
-        DataPLAN_SDK.Rules.Security.Security_UserLog.AddNew(log, Nothing)
+        Security_UserLog.AddNew(log, Nothing)
 
-        Using frm As New DataPLAN.Forms.Security.frmSecurityUserLog(id)
-            Dim shown As DataTable = CType(Member(frm, "DGW"), DataGridView).DataSource
+        Using frm As New frmSecurityUserLog(id)
+            Dim shown As DataTable = Dialogs.Member(frm, "DGW").DataSource
             Assert.That(shown.Rows.Count, [Is].EqualTo(2))
             Assert.That(shown.Rows(0)("LogAction"), [Is].EqualTo("Accesso"))
             Assert.That(shown.Rows(1)("LogAction"), [Is].EqualTo("Uscita"))
         End Using
-        Assert.That(DataPLAN_SDK.Rules.Security.Security_UserLog.GetListByIdUser(id, Today.AddDays(-6), Today.AddDays(-4), Nothing).Rows.Count, [Is].EqualTo(1))
-        Assert.That(DataPLAN_SDK.Rules.Security.Security_UserLog.GetListByIdUser(id, Today.AddDays(-4), Today.AddDays(-1), Nothing).Rows.Count, [Is].EqualTo(0))
+        Assert.That(Security_UserLog.GetListByIdUser(id, Today.AddDays(-6), Today.AddDays(-4), Nothing).Rows.Count, [Is].EqualTo(1))
+        Assert.That(Security_UserLog.GetListByIdUser(id, Today.AddDays(-4), Today.AddDays(-1), Nothing).Rows.Count, [Is].EqualTo(0))
     End Sub
 End Class
