@@ -55,14 +55,6 @@ Public Class ArchiveTests
         list.Items.Cast(Of ListViewItem).First(Function(i) i.Text = name).Selected = True
     End Sub
 
-    Private Shared Sub Press(ByVal frm As Form, ByVal key As Keys)
-        Dialogs.Call(frm, "OnKeyDown", New KeyEventArgs(key))
-    End Sub
-
-    Private Shared Sub Click(ByVal frm As Form, ByVal button As String)
-        CType(Dialogs.Member(frm, button), ToolStripButton).PerformClick()
-    End Sub
-
     <Test>
     Public Sub TheListShowsOneRowPerArchiveFolder()
         Using frm As frmArchive = OpenArchiveForm()
@@ -73,7 +65,7 @@ Public Class ArchiveTests
     <Test>
     Public Sub NewAsksANameAndCreatesAnEmptyArchiveWithItsStores()
         Using frm As frmArchive = OpenArchiveForm(), answers As New Dialogs(Dialogs.Type("Gamma"))
-            Press(frm, Keys.F3)
+            Dialogs.Press(frm, Keys.F3)
             Assert.That(answers.Said("Creazione nuovo archivio"), [Is].True)
             Assert.That(Rows(frm), [Is].EqualTo({"Alfa", "Beta", "Gamma"}))
         End Using
@@ -87,8 +79,8 @@ Public Class ArchiveTests
     <Test>
     Public Sub NewRefusesATakenOrInvalidNameWithAMessageAndCreatesNothing()
         Using frm As frmArchive = OpenArchiveForm(), answers As New Dialogs(Dialogs.Type("alfa"), Dialogs.Answer(DialogResult.OK), Dialogs.Type("a:b"), Dialogs.Answer(DialogResult.OK))
-            Press(frm, Keys.F3)
-            Press(frm, Keys.F3)
+            Dialogs.Press(frm, Keys.F3)
+            Dialogs.Press(frm, Keys.F3)
             Assert.That(answers.Said("esiste già"), [Is].True)
             Assert.That(answers.Said("non è valido"), [Is].True)
             Assert.That(Rows(frm), [Is].EqualTo({"Alfa", "Beta"}))
@@ -100,10 +92,10 @@ Public Class ArchiveTests
     Public Sub DeleteRemovesTheSelectedArchiveAfterSeiSicuro()
         Using frm As frmArchive = OpenArchiveForm(), answers As New Dialogs(Dialogs.Answer(DialogResult.No), Dialogs.Answer(DialogResult.Yes))
             SelectRow(frm, "Beta")
-            Press(frm, Keys.Delete)
+            Dialogs.Press(frm, Keys.Delete)
             Assert.That(Names, [Is].EqualTo({"Alfa", "Beta"}))
             SelectRow(frm, "Beta")
-            Press(frm, Keys.Delete)
+            Dialogs.Press(frm, Keys.Delete)
             Assert.That(answers.Said("Sei sicuro?"), [Is].True)
             Assert.That(Rows(frm), [Is].EqualTo({"Alfa"}))
         End Using
@@ -166,7 +158,7 @@ Public Class ArchiveTests
         DataPLAN.Common.Configuration.archiveCurrent = "Nessuno"
         Dim loadBeta As Action(Of Form) = Sub(f)
                                               SelectRow(f, "Beta")
-                                              Click(f, "btnLoad")
+                                              Dialogs.Click(f, "btnLoad")
                                           End Sub
         Using answers As New Dialogs(loadBeta, Dialogs.Answer(DialogResult.Yes)), menu As DataPLAN.Forms.frmMenuCompact = OpenMenu()
             Assert.That(answers.Said("Gestione archivi"), [Is].True)

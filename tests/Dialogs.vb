@@ -81,6 +81,43 @@ Public NotInheritable Class Dialogs
                End Sub
     End Function
 
+    ''' <summary>Presses the key in the window, as its key handler gets it.</summary>
+    Public Shared Sub Press(ByVal frm As Form, ByVal key As Keys)
+        [Call](frm, "OnKeyDown", New KeyEventArgs(key))
+    End Sub
+
+    ''' <summary>Clicks the window's button or tool strip button of that name.</summary>
+    Public Shared Sub Click(ByVal frm As Form, ByVal button As String)
+        Member(frm, button).PerformClick()
+    End Sub
+
+    ''' <summary>Chooses in the combo the item shown with the text.</summary>
+    Public Shared Sub Choose(ByVal frm As Form, ByVal combo As String, ByVal text As String)
+        Dim box As ComboBox = Member(frm, combo)
+        box.SelectedIndex = box.FindStringExact(text)
+    End Sub
+
+    ''' <summary>True when the combo offers an item shown with the text.</summary>
+    Public Shared Function Offers(ByVal frm As Form, ByVal combo As String, ByVal text As String) As Boolean
+        Dim box As ComboBox = Member(frm, combo)
+        Return box.Items.Cast(Of Object).Any(Function(i) box.GetItemText(i) = text)
+    End Function
+
+    ''' <summary>The texts of the grid's visible text columns, "/" between cells and "," between rows.</summary>
+    Public Shared Function Rows(ByVal frm As Form) As String
+        Dim grid As DataGridView = Member(frm, "DGW")
+        Return String.Join(",", grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("/", r.Cells.Cast(Of DataGridViewCell).Where(Function(c) c.OwningColumn.Visible AndAlso TypeOf c.OwningColumn Is DataGridViewTextBoxColumn).Select(Function(c) Convert.ToString(c.Value)))))
+    End Function
+
+    ''' <summary>Types the file's name in the file dialog and presses its Save or Open button.</summary>
+    Public Shared Function ChooseFile(ByVal file As String) As Action(Of Form)
+        Return Sub(f)
+                   Dim dialog As FileDialog = Member(f, "owner")
+                   Member(dialog, "fileNameComboBox").Text = file
+                   Member(dialog, "openSaveButton").PerformClick()
+               End Sub
+    End Function
+
     ''' <summary>Reads a member (field or property, of any access) of the object by name.</summary>
     Public Shared Function Member(ByVal obj As Object, ByVal name As String) As Object
         Const flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance

@@ -17,15 +17,6 @@ Public Class LibraryTests
         Return tree
     End Function
 
-    ''' <summary>Types the file's name in the file dialog and presses its Save or Open button.</summary>
-    Private Shared Function ChooseFile(ByVal file As String) As Action(Of Form)
-        Return Sub(f)
-                   Dim dialog As FileDialog = Dialogs.Member(f, "owner")
-                   CType(Dialogs.Member(dialog, "fileNameComboBox"), ComboBox).Text = file
-                   CType(Dialogs.Member(dialog, "openSaveButton"), Button).PerformClick()
-               End Sub
-    End Function
-
     <Test>
     Public Sub EntityMenuShowsTheModuleAndItsEntryOpensItsForm()
         SignInAdmin()
@@ -122,7 +113,7 @@ Public Class LibraryTests
         SignInAdmin()
         LoadLibrary()
         Dim file As String = IO.Path.Combine(Folder, "Licenze.xml")
-        Using frm As New DataPLAN.Forms.frmLibraryLoaded(), windows As New Dialogs(ChooseFile(file), Dialogs.Answer(DialogResult.OK), ChooseFile(file), Dialogs.Answer(DialogResult.OK))
+        Using frm As New DataPLAN.Forms.frmLibraryLoaded(), windows As New Dialogs(Dialogs.ChooseFile(file), Dialogs.Answer(DialogResult.OK), Dialogs.ChooseFile(file), Dialogs.Answer(DialogResult.OK))
             Dim lv As ListView = Dialogs.Member(frm, "lvLibrary")
             Dim handle As IntPtr = lv.Handle
             Dialogs.Call(frm, "lvLibrary_Fill")

@@ -13,32 +13,6 @@ Public Class OptionsTests
         Archives.Load(name)
     End Sub
 
-    Private Shared Sub Press(ByVal frm As Form, ByVal key As Keys)
-        Dialogs.Call(frm, "OnKeyDown", New KeyEventArgs(key))
-    End Sub
-
-    Private Shared Sub Click(ByVal frm As Form, ByVal button As String)
-        Dialogs.Member(frm, button).PerformClick()
-    End Sub
-
-    ''' <summary>Chooses in the combo the item shown with the text.</summary>
-    Private Shared Sub Choose(ByVal frm As Form, ByVal combo As String, ByVal text As String)
-        Dim box As ComboBox = Dialogs.Member(frm, combo)
-        box.SelectedIndex = box.FindStringExact(text)
-    End Sub
-
-    ''' <summary>The texts of the grid's visible text columns, "/" between cells and "," between rows.</summary>
-    Private Shared Function Rows(ByVal frm As Form) As String
-        Dim grid As DataGridView = Dialogs.Member(frm, "DGW")
-        Return String.Join(",", grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("/", r.Cells.Cast(Of DataGridViewCell).Where(Function(c) c.OwningColumn.Visible AndAlso TypeOf c.OwningColumn Is DataGridViewTextBoxColumn).Select(Function(c) Convert.ToString(c.Value)))))
-    End Function
-
-    ''' <summary>True when the combo offers an item shown with the text.</summary>
-    Private Shared Function Offers(ByVal frm As Form, ByVal combo As String, ByVal text As String) As Boolean
-        Dim box As ComboBox = Dialogs.Member(frm, combo)
-        Return box.Items.Cast(Of Object).Any(Function(i) box.GetItemText(i) = text)
-    End Function
-
     ''' <summary>OK stores the firm's name, the logo chosen in the file dialog and the quick-bar choice.</summary>
     <Test>
     Public Sub OptionsOkSavesFirmLogoAndQuickBar()
@@ -48,18 +22,12 @@ Public Class OptionsTests
         Using bmp As New Drawing.Bitmap(8, 8)
             bmp.Save(logo)
         End Using
-        ' The file dialog's Open, with the file typed in its name box.
-        Dim chooseLogo As Action(Of Form) = Sub(f)
-                                                Dim dialog As Object = Dialogs.Member(f, "owner")
-                                                Dialogs.Member(dialog, "fileNameComboBox").Text = logo
-                                                Dialogs.Member(dialog, "openSaveButton").PerformClick()
-                                            End Sub
-        Using frm As New frmOptions, answers As New Dialogs(chooseLogo)
+        Using frm As New frmOptions, answers As New Dialogs(Dialogs.ChooseFile(logo))
             frm.Show()
             Dialogs.Member(frm, "txtFirmName").Text = "Rossi SpA"
             Dialogs.Member(frm, "chkQuickBar").Checked = True
-            Click(frm, "btnLogo")
-            Click(frm, "btnOK")
+            Dialogs.Click(frm, "btnLogo")
+            Dialogs.Click(frm, "btnOK")
             Assert.That(answers.Unanswered, [Is].Empty)
             Assert.That(frm.DialogResult, [Is].EqualTo(DialogResult.OK))
         End Using
@@ -76,17 +44,17 @@ Public Class OptionsTests
         OpenArchive("Alfa")
         Dim shown As New List(Of String)
         Dim addAndDelete As Action(Of Form) = Sub(f)
-                                                  Choose(f, "cmbEntity", "Sicurezza")
-                                                  Click(f, "btnOK")
-                                                  shown.Add(Rows(f) & " | " & Offers(f, "cmbEntity", "Sicurezza"))
+                                                  Dialogs.Choose(f, "cmbEntity", "Sicurezza")
+                                                  Dialogs.Click(f, "btnOK")
+                                                  shown.Add(Dialogs.Rows(f) & " | " & Dialogs.Offers(f, "cmbEntity", "Sicurezza"))
                                                   CType(Dialogs.Member(f, "DGW"), DataGridView).Rows(0).Selected = True
-                                                  Click(f, "btnDelete")
-                                                  shown.Add(Rows(f) & " | " & Offers(f, "cmbEntity", "Sicurezza"))
+                                                  Dialogs.Click(f, "btnDelete")
+                                                  shown.Add(Dialogs.Rows(f) & " | " & Dialogs.Offers(f, "cmbEntity", "Sicurezza"))
                                                   f.Close()
                                               End Sub
         Using frm As New frmOptions, answers As New Dialogs(addAndDelete, Dialogs.Answer(DialogResult.Yes), Dialogs.Answer(DialogResult.Yes))
             frm.Show()
-            Click(frm, "btnQuickBar")
+            Dialogs.Click(frm, "btnQuickBar")
             Assert.That(answers.Said("Sei sicuro?"), [Is].True)
             Assert.That(answers.Unanswered, [Is].Empty)
         End Using
@@ -121,17 +89,17 @@ Public Class OptionsTests
                        Return Sub(f)
                                   shown.Add(Dialogs.Member(f, "txtDescription").Text & "/" & Dialogs.Member(f, "cmbFeature_Type").Text)
                                   Dialogs.Member(f, "txtDescription").Text = description
-                                  Choose(f, "cmbFeature_Type", type)
-                                  Click(f, "btnSave")
+                                  Dialogs.Choose(f, "cmbFeature_Type", type)
+                                  Dialogs.Click(f, "btnSave")
                               End Sub
                    End Function
         Dim yes As Action(Of Form) = Dialogs.Answer(DialogResult.Yes)
         Using frm As New frmFeature, answers As New Dialogs(edit("Colore", "List"), yes, edit("Peso", "Number"), yes)
             frm.Show()
-            Press(frm, Keys.F3)
-            Assert.That(Rows(frm), [Is].EqualTo("Colore/List"))
-            Press(frm, Keys.F2)
-            Assert.That(Rows(frm), [Is].EqualTo("Peso/Number"))
+            Dialogs.Press(frm, Keys.F3)
+            Assert.That(Dialogs.Rows(frm), [Is].EqualTo("Colore/List"))
+            Dialogs.Press(frm, Keys.F2)
+            Assert.That(Dialogs.Rows(frm), [Is].EqualTo("Peso/Number"))
             Assert.That(answers.Said("Sei sicuro?"), [Is].True)
             Assert.That(answers.Unanswered, [Is].Empty)
         End Using
@@ -208,7 +176,7 @@ Public Class OptionsTests
                 Assert.That(Dialogs.Member(frm, button).Enabled, [Is].False, button)
             Next
             For Each key As Keys In {Keys.F3, Keys.F2, Keys.Delete}
-                Press(frm, key)
+                Dialogs.Press(frm, key)
             Next
             Assert.That(answers.Seen, [Is].Empty)
         End Using

@@ -26,35 +26,9 @@ Public Class SecurityTests
         Return frm
     End Function
 
-    Private Shared Sub Press(ByVal frm As Form, ByVal key As Keys)
-        Dialogs.Call(frm, "OnKeyDown", New KeyEventArgs(key))
-    End Sub
-
-    Private Shared Sub Click(ByVal frm As Form, ByVal button As String)
-        Dialogs.Member(frm, button).PerformClick()
-    End Sub
-
     Private Shared Sub SelectRow(ByVal frm As Form, ByVal index As Integer)
         CType(Dialogs.Member(frm, "DGW"), DataGridView).Rows(index).Selected = True
     End Sub
-
-    ''' <summary>Chooses in the combo the item shown with the text.</summary>
-    Private Shared Sub Choose(ByVal frm As Form, ByVal combo As String, ByVal text As String)
-        Dim box As ComboBox = Dialogs.Member(frm, combo)
-        box.SelectedIndex = box.FindStringExact(text)
-    End Sub
-
-    ''' <summary>The texts of the grid's visible text columns, "/" between cells and "," between rows.</summary>
-    Private Shared Function Rows(ByVal frm As Form) As String
-        Dim grid As DataGridView = Dialogs.Member(frm, "DGW")
-        Return String.Join(",", grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("/", r.Cells.Cast(Of DataGridViewCell).Where(Function(c) c.OwningColumn.Visible AndAlso TypeOf c.OwningColumn Is DataGridViewTextBoxColumn).Select(Function(c) Convert.ToString(c.Value)))))
-    End Function
-
-    ''' <summary>True when the combo offers an item shown with the text.</summary>
-    Private Shared Function Offers(ByVal frm As Form, ByVal combo As String, ByVal text As String) As Boolean
-        Dim box As ComboBox = Dialogs.Member(frm, combo)
-        Return box.Items.Cast(Of Object).Any(Function(i) box.GetItemText(i) = text)
-    End Function
 
     <Test>
     Public Sub UserListShowsUsersAndHidesEditButtonsWithoutModifyPermission()
@@ -64,7 +38,7 @@ Public Class SecurityTests
         For Each signIn As Object() In {New Object() {1L, "admin", True}, New Object() {id, "pw1", False}}
             Common.UserInfoCurrent = Security_User.CheckLogin(signIn(0), signIn(1))
             Using frm As frmSecurityUser = OpenUsers()
-                Assert.That(Rows(frm), [Is].EqualTo("admin/Amministratore//,mario/mario//"))
+                Assert.That(Dialogs.Rows(frm), [Is].EqualTo("admin/Amministratore//,mario/mario//"))
                 For Each button As String In {"btnNew", "btnModify", "btnDelete"}
                     Assert.That(CType(Dialogs.Member(frm, button), ToolStripItem).Visible, [Is].EqualTo(signIn(2)), button)
                 Next
@@ -85,21 +59,21 @@ Public Class SecurityTests
                                           Dialogs.Member(f, "txtPassword").Text = "pw1"
                                           Dialogs.Member(f, "txtQuestion").Text = "Colore?"
                                           Dialogs.Member(f, "txtResponse").Text = "Blu"
-                                          Click(f, "btnSave")
+                                          Dialogs.Click(f, "btnSave")
                                       End Sub
         Dim shown As String = Nothing
         Dim rename As Action(Of Form) = Sub(f)
                                             shown = String.Join("/", {"txtUsername", "txtName", "txtPassword", "txtQuestion", "txtResponse"}.Select(Function(box) Dialogs.Member(f, box).Text))
                                             Dialogs.Member(f, "txtName").Text = "Mario Rossi"
-                                            Click(f, "btnSave")
+                                            Dialogs.Click(f, "btnSave")
                                         End Sub
         Dim yes As Action(Of Form) = Dialogs.Answer(DialogResult.Yes)
         Using frm As frmSecurityUser = OpenUsers(), answers As New Dialogs(fill, yes, rename, yes)
-            Press(frm, Keys.F3)
-            Assert.That(Rows(frm), [Is].EqualTo("admin/Amministratore//,mario/Mario/Colore?/Blu"))
+            Dialogs.Press(frm, Keys.F3)
+            Assert.That(Dialogs.Rows(frm), [Is].EqualTo("admin/Amministratore//,mario/Mario/Colore?/Blu"))
             SelectRow(frm, 1)
-            Press(frm, Keys.F2)
-            Assert.That(Rows(frm), [Is].EqualTo("admin/Amministratore//,mario/Mario Rossi/Colore?/Blu"))
+            Dialogs.Press(frm, Keys.F2)
+            Assert.That(Dialogs.Rows(frm), [Is].EqualTo("admin/Amministratore//,mario/Mario Rossi/Colore?/Blu"))
             Assert.That(answers.Said("Sei sicuro?"), [Is].True)
             Assert.That(answers.Unanswered, [Is].Empty)
         End Using
@@ -115,9 +89,9 @@ Public Class SecurityTests
 
         Using frm As frmSecurityUser = OpenUsers(), answers As New Dialogs(Dialogs.Answer(DialogResult.Yes))
             SelectRow(frm, 1)
-            Press(frm, Keys.Delete)
+            Dialogs.Press(frm, Keys.Delete)
             Assert.That(answers.Said("Sei sicuro?"), [Is].True)
-            Assert.That(Rows(frm), [Is].EqualTo("admin/Amministratore//"))
+            Assert.That(Dialogs.Rows(frm), [Is].EqualTo("admin/Amministratore//"))
         End Using
         Assert.That(Security_User.GetSingle(id).Rows.Count, [Is].EqualTo(0))
         Assert.That(Security_UserPermition.GetListByIdUser(id).Rows.Count, [Is].EqualTo(0))
@@ -133,18 +107,18 @@ Public Class SecurityTests
         Dim id As Long = AddUser("mario", "pw1")
         Dim shown As New List(Of String)
         Dim grantAndDelete As Action(Of Form) = Sub(f)
-                                                    Choose(f, "cmbEntity", "Cestino")
-                                                    Choose(f, "cmbPermissionType", "Modifica")
-                                                    Click(f, "btnOK")
-                                                    shown.Add(Rows(f) & " | " & Offers(f, "cmbEntity", "Cestino"))
+                                                    Dialogs.Choose(f, "cmbEntity", "Cestino")
+                                                    Dialogs.Choose(f, "cmbPermissionType", "Modifica")
+                                                    Dialogs.Click(f, "btnOK")
+                                                    shown.Add(Dialogs.Rows(f) & " | " & Dialogs.Offers(f, "cmbEntity", "Cestino"))
                                                     SelectRow(f, 0)
-                                                    Click(f, "btnDelete")
-                                                    shown.Add(Rows(f) & " | " & Offers(f, "cmbEntity", "Cestino"))
+                                                    Dialogs.Click(f, "btnDelete")
+                                                    shown.Add(Dialogs.Rows(f) & " | " & Dialogs.Offers(f, "cmbEntity", "Cestino"))
                                                     f.Close()
                                                 End Sub
         Using frm As frmSecurityUser = OpenUsers(), answers As New Dialogs(grantAndDelete, Dialogs.Answer(DialogResult.Yes), Dialogs.Answer(DialogResult.Yes))
             SelectRow(frm, 1)
-            Click(frm, "btnUserPermittion")
+            Dialogs.Click(frm, "btnUserPermittion")
             Assert.That(answers.Said("Sei sicuro?"), [Is].True)
             Assert.That(answers.Unanswered, [Is].Empty)
         End Using
