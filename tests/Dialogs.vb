@@ -30,9 +30,13 @@ Public NotInheritable Class Dialogs
         Return Sub(f) f.DialogResult = result
     End Function
 
-    ''' <summary>Types the text in the input box and confirms it.</summary>
+    ''' <summary>Types the text in the input box and confirms it; another window (an error) is cancelled, so that the test fails on its asserts.</summary>
     Public Shared Function Type(ByVal text As String) As Action(Of Form)
         Return Sub(f)
+                   If Not f.Controls.OfType(Of TextBox).Any Then
+                       f.DialogResult = DialogResult.Cancel
+                       Return
+                   End If
                    f.Controls.OfType(Of TextBox).First.Text = text
                    f.DialogResult = DialogResult.OK
                End Sub

@@ -57,17 +57,6 @@ Public Class TrashTests
         grid.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells.Cast(Of DataGridViewCell).Any(Function(c) text.Equals(c.Value))).Selected = True
     End Sub
 
-    Private Shared Sub Click(ByVal frm As Form, ByVal button As String)
-        CType(Dialogs.Member(frm, button), ToolStripItem).PerformClick()
-    End Sub
-
-    ''' <summary>Types the name in the bank's input box; another window (an error) is cancelled, so that the test fails on its asserts.</summary>
-    Private Shared Function TypeBankName(ByVal name As String) As Action(Of Form)
-        Return Sub(f)
-                   If f.Controls.OfType(Of TextBox).Any Then Dialogs.Type(name)(f) Else f.DialogResult = DialogResult.Cancel
-               End Sub
-    End Function
-
     <Test>
     Public Sub TrashWindowFromTheMenuRestoresDeletesAndEmpties()
         Dim colore As Long = AddFeature("Colore")
@@ -79,10 +68,10 @@ Public Class TrashTests
         Setting.Bank.Delete(AddBank("Banca Due"))
         Dim actOnTrash As Action(Of Form) = Sub(f)
                                                 SelectRow(f, "Banca Uno")
-                                                Click(f, "btnUndo")
+                                                Dialogs.Click(f, "btnUndo")
                                                 SelectRow(f, "Colore")
-                                                Click(f, "btnDelete")
-                                                Click(f, "btnDeleteAll")
+                                                Dialogs.Click(f, "btnDelete")
+                                                Dialogs.Click(f, "btnDeleteAll")
                                             End Sub
         Using answers As New Dialogs(actOnTrash, Dialogs.Answer(DialogResult.Yes), Dialogs.Answer(DialogResult.Yes), Dialogs.Answer(DialogResult.Yes)), menu As DataPLAN.Forms.frmMenuCompact = OpenMenu()
             Dialogs.Call(menu, "Menu_Click", Node(menu, "DataPLAN_Trash"))
@@ -103,14 +92,14 @@ Public Class TrashTests
         AddDeadline(Entity.SubEntity.Feature, AddFeature("Colore"), "Colore", Today)
         Dim actOnDeadlines As Action(Of Form) = Sub(f)
                                                     SelectRow(f, "Banca Uno")
-                                                    Click(f, "btnModify")
+                                                    Dialogs.Click(f, "btnModify")
                                                     SelectRow(f, "Colore")
-                                                    Click(f, "btnModify")
+                                                    Dialogs.Click(f, "btnModify")
                                                     SelectRow(f, "Colore")
-                                                    Click(f, "btnDelete")
+                                                    Dialogs.Click(f, "btnDelete")
                                                     f.Close()
                                                 End Sub
-        Using answers As New Dialogs(actOnDeadlines, TypeBankName("Banca Due"), Dialogs.Answer(DialogResult.Cancel), Dialogs.Answer(DialogResult.Yes)), menu As DataPLAN.Forms.frmMenuCompact = OpenMenu()
+        Using answers As New Dialogs(actOnDeadlines, Dialogs.Type("Banca Due"), Dialogs.Answer(DialogResult.Cancel), Dialogs.Answer(DialogResult.Yes)), menu As DataPLAN.Forms.frmMenuCompact = OpenMenu()
             Dialogs.Call(menu, "Menu_Click", Node(menu, "DataPLAN_Deadline"))
             Assert.That(answers.Said("Modifica la banca:"), [Is].True, String.Join(" / ", answers.Seen))
             Assert.That(answers.Said("Modifica caratteristica..."), [Is].True)
@@ -125,12 +114,12 @@ Public Class TrashTests
     Public Sub ActionHistoryModifiesABankInItsInputBoxAndAFeatureInItsWindow()
         AddBank("Banca Uno")
         AddFeature("Colore")
-        Using answers As New Dialogs(TypeBankName("Banca Due"), Dialogs.Answer(DialogResult.Cancel)), frm As New DataPLAN.frmSecurityUserAction(1)
+        Using answers As New Dialogs(Dialogs.Type("Banca Due"), Dialogs.Answer(DialogResult.Cancel)), frm As New DataPLAN.frmSecurityUserAction(1)
             frm.Show()
             SelectRow(frm, "Banca Uno")
-            Click(frm, "btnModify")
+            Dialogs.Click(frm, "btnModify")
             SelectRow(frm, "Colore")
-            Click(frm, "btnModify")
+            Dialogs.Click(frm, "btnModify")
             Assert.That(answers.Said("Modifica la banca:"), [Is].True, String.Join(" / ", answers.Seen))
             Assert.That(answers.Said("Modifica caratteristica..."), [Is].True)
             Assert.That(answers.Unanswered, [Is].Empty)
@@ -142,12 +131,12 @@ Public Class TrashTests
     Public Sub DeleteFromTheActionHistoryOfTheSecurityWindowCountsInTheMenuTrash()
         AddBank("Banca Uno")
         Dim openActions As Action(Of Form) = Sub(f)
-                                                 Click(f, "btnSecurityUserAction")
+                                                 Dialogs.Click(f, "btnSecurityUserAction")
                                                  f.Close()
                                              End Sub
         Dim deleteRow As Action(Of Form) = Sub(f)
                                                SelectRow(f, "Banca Uno")
-                                               Click(f, "btnDelete")
+                                               Dialogs.Click(f, "btnDelete")
                                                f.Close()
                                            End Sub
         Using answers As New Dialogs(openActions, deleteRow, Dialogs.Answer(DialogResult.Yes)), menu As DataPLAN.Forms.frmMenuCompact = OpenMenu()
@@ -213,7 +202,7 @@ Public Class TrashTests
             Assert.That(grid.Rows(0).Cells(3).Value, [Is].EqualTo("admin"))
 
             CType(Dialogs.Member(frm, "chkUsername"), CheckBox).Checked = False
-            Click(frm, "btnList")
+            Dialogs.Click(frm, "btnList")
             Assert.That(grid.RowCount, [Is].EqualTo(2))
         End Using
     End Sub
