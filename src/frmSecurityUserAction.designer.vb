@@ -126,7 +126,7 @@ Partial Class frmSecurityUserAction
         '
         Me.ColumnImage.DataPropertyName = "Image"
         DataGridViewCellStyle3.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
-        DataGridViewCellStyle3.NullValue = "DataPLAN.My.Resources.Resources.trash_empty"
+        DataGridViewCellStyle3.NullValue = Global.DataPLAN.My.Resources.Resources.trash_empty
         Me.ColumnImage.DefaultCellStyle = DataGridViewCellStyle3
         Me.ColumnImage.HeaderText = ""
         Me.ColumnImage.Name = "ColumnImage"

@@ -106,7 +106,7 @@ Public Class frmSecurityUserAction
             ' selected row.
             Dim DT_Security_User As New Data.Security.Security_UserDataTable
 
-            DT_Security_UserAction = Rules.Security.Security_UserAction.GetHistory(IIf(chkUsername.Checked, cmbSecurityUser.SelectedItem.item(DT_Security_User.UsernameColumn.Caption), String.Empty), cmbHistoryDateFrom.Value, cmbHistoryDateTo.Value)
+            DT_Security_UserAction = Rules.Security.Security_UserAction.GetHistory(If(chkUsername.Checked, cmbSecurityUser.SelectedItem.item(DT_Security_User.UsernameColumn.Caption), String.Empty), cmbHistoryDateFrom.Value, cmbHistoryDateTo.Value)
 
             DGW.DataSource = DT_Security_UserAction
 

@@ -120,7 +120,7 @@ Public Class ArchiveTests
     End Sub
 
     <Test>
-    Public Sub WithoutEditPermissionOnOptionsNewDeleteAndLoadAreDisabled()
+    Public Sub WithoutEditPermissionOnOptionsNewDeleteAndLoadAreDisabledAlsoFromKeysAndDoubleClick()
         Dim permitions As New DataPLAN_SDK.Data.Security.Security_UserPermitionDataTable
         permitions.Rows.Add(0, 2, Security.Common.Entity_Options, Security.Common.PermitionType.Select)
         Security.Security_UserPermition.AddNew(permitions)
@@ -132,7 +132,17 @@ Public Class ArchiveTests
                 Assert.That(CType(Dialogs.Member(frm, button), ToolStripButton).Enabled, [Is].False, button)
             Next
             Assert.That(CType(Dialogs.Member(frm, "btnRestore"), ToolStripButton).Enabled, [Is].True)
+            Using answers As New Dialogs(Dialogs.Answer(DialogResult.Yes), Dialogs.Answer(DialogResult.Yes), Dialogs.Type("Gamma"))
+                SelectRow(frm, "Beta")
+                Dialogs.Press(frm, Keys.Delete)
+                SelectRow(frm, "Alfa")
+                Dialogs.Call(Dialogs.Member(frm, "lvArchive"), "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0))
+                Dialogs.Press(frm, Keys.F3)
+                Assert.That(answers.Seen, [Is].Empty)
+            End Using
         End Using
+        Assert.That(Names, [Is].EqualTo({"Alfa", "Beta"}))
+        Assert.That(Setting.SettingArchive.ArchiveCurrent, [Is].Null.Or.Empty)
     End Sub
 
     <Test>

@@ -48,6 +48,21 @@ Public Class LibraryTests
     End Sub
 
     <Test>
+    Public Sub AFileInTheLibraryFolderThatIsNoModuleIsToldToTheUser()
+        SignInAdmin()
+        Dim broken As String = IO.Path.Combine(Setup.Common.DataPLAN_DirectoryPath, "Library", "Rotto.dll")
+        IO.File.WriteAllText(broken, "non è una libreria")
+        Try
+            Using menu As New DataPLAN.Forms.frmMenuCompact(), windows As New Dialogs()
+                LoadMenu(menu)
+                Assert.That(windows.Seen, [Is].Not.Empty)
+            End Using
+        Finally
+            IO.File.Delete(broken)
+        End Try
+    End Sub
+
+    <Test>
     Public Sub QuickBarShowsTheEntityEntriesAndAButtonOpensItsForm()
         SignInAdmin()
         Setting.SettingArchive.ArchiveCurrent = "Prova"

@@ -17,9 +17,8 @@ Public Module Configuration
     Public Property archiveCurrent() As String
         Get
             Dim oProductKey As RegistryKey
-            ' The key is opened writable even for reads, so reading a setting also needs write
-            ' access to HKLM. Without it, the open throws instead of returning Nothing.
-            oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN", True)
+            ' The key is opened read-only for reads; it is created, writable, only to write a default.
+            oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN")
 
             ' The default is written only when the whole key is missing. A value never set reads
             ' back as Nothing, which converts to an empty string, 0 or False; the getters whose
@@ -46,7 +45,7 @@ Public Module Configuration
     Public Property lastIdUserLogin() As Integer
         Get
             Dim oProductKey As RegistryKey
-            oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN", True)
+            oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN")
 
             If IsNothing(oProductKey) Then
                 oProductKey = LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
@@ -68,9 +67,9 @@ Public Module Configuration
     Public Property autoLogin() As Boolean
         Get
             Dim oProductKey As RegistryKey
-            oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN", True)
+            oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN")
 
-            If IsNothing(oProductKey) Then oProductKey = LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
+            If IsNothing(oProductKey) OrElse IsNothing(oProductKey.GetValue("autoLogin")) Then oProductKey = LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
             If IsNothing(oProductKey.GetValue("autoLogin")) Then
                 oProductKey.SetValue("autoLogin", True)
             End If
@@ -93,9 +92,9 @@ Public Module Configuration
     Public Property autoIdUserLogin() As Int32
         Get
             Dim oProductKey As RegistryKey
-            oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN", True)
+            oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN")
 
-            If IsNothing(oProductKey) Then oProductKey = LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
+            If IsNothing(oProductKey) OrElse IsNothing(oProductKey.GetValue("autoIdUserLogin")) Then oProductKey = LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
             If IsNothing(oProductKey.GetValue("autoIdUserLogin")) Then
                 'Código do usuário admin
                 oProductKey.SetValue("autoIdUserLogin", "1")
@@ -116,9 +115,9 @@ Public Module Configuration
     Public Property autoPwdLogin() As String
         Get
             Dim oProductKey As RegistryKey
-            oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN", True)
+            oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN")
 
-            If IsNothing(oProductKey) Then oProductKey = LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
+            If IsNothing(oProductKey) OrElse IsNothing(oProductKey.GetValue("autoPwdLogin")) Then oProductKey = LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
             If IsNothing(oProductKey.GetValue("autoPwdLogin")) Then
                 oProductKey.SetValue("autoPwdLogin", "admin")
             End If
@@ -141,9 +140,9 @@ Public Module Configuration
     Public Property BackupPath() As String
         Get
             Dim oProductKey As RegistryKey
-            oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN", True)
+            oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN")
 
-            If IsNothing(oProductKey) Then oProductKey = LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
+            If IsNothing(oProductKey) OrElse IsNothing(oProductKey.GetValue("BackupPath")) Then oProductKey = LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
             If IsNothing(oProductKey.GetValue("BackupPath")) Then
                 ' The default is computed once from SettingArchive.ServerPath and then kept. For
                 ' example, "C:\Data" gives "C:\Data\Backup", and a later change to ServerPath does
@@ -169,11 +168,11 @@ Public Module Configuration
     Public Property BackupFrequecyType() As FrequencyType
         Get
             Dim oProductKey As RegistryKey
-            oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN", True)
+            oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN")
 
             If IsNothing(oProductKey) Then
                 oProductKey = LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
-                oProductKey.SetValue("BackupFrequecyType", CType(0, FrequencyType))
+                oProductKey.SetValue("BackupFrequecyType", 0)
             End If
 
             Return CType(oProductKey.GetValue("BackupFrequecyType"), FrequencyType)
@@ -198,7 +197,7 @@ Public Module Configuration
     Public Property MenuQuickBar() As Boolean
         Get
             Dim oProductKey As RegistryKey
-            oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN", True)
+            oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN")
 
             If IsNothing(oProductKey) Then
                 oProductKey = LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
@@ -219,7 +218,7 @@ Public Module Configuration
     Public Property MenuMaximizedChilds() As Boolean
         Get
             Dim oProductKey As RegistryKey
-            oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN", True)
+            oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN")
 
             If IsNothing(oProductKey) Then
                 oProductKey = LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
@@ -240,7 +239,7 @@ Public Module Configuration
     Public Property MenuAssistant() As Boolean
         Get
             Dim oProductKey As RegistryKey
-            oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN", True)
+            oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN")
 
             If IsNothing(oProductKey) Then
                 oProductKey = LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
@@ -261,7 +260,7 @@ Public Module Configuration
     Public Property MenuAssistantLog() As Boolean
         Get
             Dim oProductKey As RegistryKey
-            oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN", True)
+            oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN")
 
             If IsNothing(oProductKey) Then
                 oProductKey = LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
@@ -285,9 +284,9 @@ Public Module Configuration
     Public Property MenuAssistantVolume() As Integer
         Get
             Dim oProductKey As RegistryKey
-            oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN", True)
+            oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN")
 
-            If IsNothing(oProductKey) Then oProductKey = LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
+            If IsNothing(oProductKey) OrElse IsNothing(oProductKey.GetValue("MenuAssistantVolume")) Then oProductKey = LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")
             If IsNothing(oProductKey.GetValue("MenuAssistantVolume")) Then
                 ' The default 100 is written when the value is missing.
                 oProductKey.SetValue("MenuAssistantVolume", 100)
@@ -307,7 +306,7 @@ Public Module Configuration
     Public Property MenuAssistantVoice() As String
         Get
             Dim oProductKey As RegistryKey
-            oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN", True)
+            oProductKey = LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN")
 
             If IsNothing(oProductKey) Then
                 oProductKey = LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN")

@@ -159,7 +159,7 @@ Partial Class frmDeadline
         '
         Me.ColumnImage.DataPropertyName = "Image"
         DataGridViewCellStyle6.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
-        DataGridViewCellStyle6.NullValue = "DataPLAN.My.Resources.Resources.trash_empty"
+        DataGridViewCellStyle6.NullValue = My.Resources.Resources.trash_empty
         Me.ColumnImage.DefaultCellStyle = DataGridViewCellStyle6
         Me.ColumnImage.HeaderText = ""
         Me.ColumnImage.Image = My.Resources.Resources.trash_empty

@@ -156,6 +156,7 @@ Namespace Forms
                     ' Closing the menu with any result other than OK logs the Close and goes back
                     ' to the login dialog for a new sign-in; each repeat nests another Login/Start
                     ' call on the stack.
+                    frm.Dispose()
                     Login()
                 End If
                 frm = Nothing

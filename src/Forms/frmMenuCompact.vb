@@ -90,6 +90,7 @@ Public Class frmMenuCompact
                 If archiveForm.ShowDialog = Windows.Forms.DialogResult.OK Then
                     Me.lblCurrentDatabase.Text = Common.Configuration.archiveCurrent
                 End If
+                archiveForm.Dispose()
                 archiveForm = Nothing
             End If
 
@@ -194,6 +195,7 @@ Public Class frmMenuCompact
     Private Sub btnLibraryLoaded_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLibraryLoaded.Click
         Dim frm As New frmLibraryLoaded()
         frm.ShowDialog()
+        frm.Dispose()
         frm = Nothing
     End Sub
 
@@ -412,7 +414,7 @@ Public Class frmMenuCompact
                 Trash()
             End If
         Catch ex As Exception
-
+            MessageBox.Dialog.Show(ex)
         Finally
             Me.lblAction.Text = "Pronto"
             Me.lvMenu.Enabled = True
@@ -658,6 +660,7 @@ Public Class frmMenuCompact
             Me.tsQuickBar.Visible = Common.Configuration.MenuQuickBar
             LoadQuickBar()
         End If
+        optionsForm.Dispose()
         optionsForm = Nothing
     End Sub
 
@@ -675,10 +678,12 @@ Public Class frmMenuCompact
                     Dim frmTrash As New frmTrash()
                     frmTrash.ShowDialog(Me)
                     Deadline()
+                    frmTrash.Dispose()
                     frmTrash = Nothing
                 Case "DataPLAN_Deadline"
                     Dim deadlineForm As New frmDeadline()
                     deadlineForm.ShowDialog(Me)
+                    deadlineForm.Dispose()
                     deadlineForm = Nothing
                 Case Else
                     lblAction.Text = "Caricamento voce sottomenu..."
@@ -742,6 +747,7 @@ Public Class frmMenuCompact
                     If archiveForm.ShowDialog() = Windows.Forms.DialogResult.OK Then
                         Me.lblCurrentDatabase.Text = Common.Configuration.archiveCurrent
                     End If
+                    archiveForm.Dispose()
                     archiveForm = Nothing
                 Case "DataPLAN_Security"
                     OpenSecurity(Nothing, System.EventArgs.Empty)

@@ -182,7 +182,7 @@ Partial Class frmTrash
         '
         Me.ColumnImage.DataPropertyName = "Image"
         DataGridViewCellStyle3.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
-        DataGridViewCellStyle3.NullValue = "DataPLAN.My.Resources.Resources.trash_empty"
+        DataGridViewCellStyle3.NullValue = Global.DataPLAN.My.Resources.Resources.trash_empty
         Me.ColumnImage.DefaultCellStyle = DataGridViewCellStyle3
         Me.ColumnImage.HeaderText = ""
         Me.ColumnImage.Image = Global.DataPLAN.My.Resources.Resources.trash_empty

@@ -11,7 +11,7 @@ Namespace Rules.Setting
                 Return CStr(path).TrimEnd("\"c, "/"c)
             End Get
             Set(ByVal value As String)
-                Setup.SettingKey.SetValue("ServerPath", value)
+                Setup.SettingKey(True).SetValue("ServerPath", value)
             End Set
         End Property
     End Module
@@ -23,7 +23,7 @@ Namespace Rules.Setting
                 Return CType(CInt(Setup.SettingKey.GetValue("CharacterCasing", 0)), CharacterCasing)
             End Get
             Set(ByVal value As CharacterCasing)
-                Setup.SettingKey.SetValue("CharacterCasing", CInt(value))
+                Setup.SettingKey(True).SetValue("CharacterCasing", CInt(value))
             End Set
         End Property
     End Module

@@ -12,9 +12,10 @@ Namespace Rules.Setup
             End Get
         End Property
 
-        ''' <summary>The registry key where the SDK keeps its settings across runs.</summary>
-        Friend Function SettingKey() As RegistryKey
-            Return Registry.LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN_SDK")
+        ''' <summary>The registry key where the SDK keeps its settings across runs; read-only unless it is to be written or is missing.</summary>
+        Friend Function SettingKey(Optional ByVal writable As Boolean = False) As RegistryKey
+            Dim key As RegistryKey = If(writable, Nothing, Registry.LocalMachine.OpenSubKey("SOFTWARE\zenroRio\DataPLAN_SDK"))
+            Return If(key, Registry.LocalMachine.CreateSubKey("SOFTWARE\zenroRio\DataPLAN_SDK"))
         End Function
     End Module
 

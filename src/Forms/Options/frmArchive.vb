@@ -24,9 +24,9 @@ Public Class frmArchive
             Case Keys.Escape
                 Me.Dispose()
             Case Keys.F3
-                btnNew_Click(btnNew, EventArgs.Empty)
+                If btnNew.Enabled Then btnNew_Click(btnNew, EventArgs.Empty)
             Case Keys.Delete
-                btnDelete_Click(btnDelete, EventArgs.Empty)
+                If btnDelete.Enabled Then btnDelete_Click(btnDelete, EventArgs.Empty)
         End Select
     End Sub
 
@@ -151,6 +151,7 @@ Public Class frmArchive
             If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Grid_Fill()
             End If
+            frm.Dispose()
             frm = Nothing
         Catch ex As Exception
             xPlanToolkit.Windows.Form.MessageBox.Dialog.Show(ex)
@@ -163,7 +164,7 @@ Public Class frmArchive
 #End Region
 
     Private Sub lvArchive_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lvArchive.MouseDoubleClick
-        btnLoad_Click(btnLoad, EventArgs.Empty)
+        If btnLoad.Enabled Then btnLoad_Click(btnLoad, EventArgs.Empty)
     End Sub
 End Class
 End Namespace

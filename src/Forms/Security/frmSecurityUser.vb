@@ -80,6 +80,7 @@ Public Class frmSecurityUser
         If frmModify.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             Grid_Fill()
         End If
+        frmModify.Dispose()
         frmModify = Nothing
     End Sub
 
@@ -97,6 +98,7 @@ Public Class frmSecurityUser
                 If frmModify.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                     Grid_Fill()
                 End If
+                frmModify.Dispose()
                 frmModify = Nothing
             End If
         Catch ex As Exception
@@ -140,6 +142,7 @@ Public Class frmSecurityUser
                 Dim Id As Long = DGW.SelectedRows(0).Cells(0).Value
                 Dim frmModify As New frmSecurityUserPermition(Id)
                 frmModify.ShowDialog()
+                frmModify.Dispose()
                 frmModify = Nothing
             End If
 
@@ -162,6 +165,7 @@ Public Class frmSecurityUser
 
             Dim frmModify As New frmSecurityUserLog(Id_User)
             frmModify.ShowDialog()
+            frmModify.Dispose()
             frmModify = Nothing
         Catch ex As Exception
             MessageBox.Dialog.Show(ex)
@@ -182,6 +186,7 @@ Public Class frmSecurityUser
             Dim frmModify As New frmSecurityUserAction(Id_User)
             frmModify.Tag = Me.Owner
             frmModify.ShowDialog()
+            frmModify.Dispose()
             frmModify = Nothing
         Catch ex As Exception
             MessageBox.Dialog.Show(ex)

@@ -115,6 +115,7 @@ Public Class frmFeature
             ' Grid riempimento
             Call Grid_Fill()
         End If
+        FNew.Dispose()
         FNew = Nothing
     End Sub
     ''' <summary> Modifica elemento</summary>
@@ -136,6 +137,7 @@ Public Class frmFeature
                 ' Grid riempmento
                 Call Grid_Fill()
             End If
+            FEdit.Dispose()
             FEdit = Nothing
         Catch ex As Exception
             ' DEBUG
