@@ -464,7 +464,7 @@ Public Class frmMenuCompact
             ' options may have turned it off.
             If Common.Configuration.MenuQuickBar = True Then
                 ' Carica la ToolStrip con le bottoniere predefinite.
-                Dim btnQuickDefault As New ToolStripButton
+                Dim btnQuickDefault As ToolStripButton
                 ' A separator goes before the default buttons only when options are permitted and
                 ' both options and security are listed in the quick bar.
                 If DataPLAN_SDK.Rules.Security.Common.CheckPermission(DataPLAN_SDK.Rules.Security.Common.Entity_Options, DataPLAN_SDK.Rules.Security.Common.PermitionType.Select) = True AndAlso DataPLAN_SDK.Rules.Setting.Quick_Bar.IsPresent(DataPLAN_Rules.Security.Common.Entity_Options, Nothing) = True AndAlso DataPLAN_SDK.Rules.Setting.Quick_Bar.IsPresent(DataPLAN_Rules.Security.Common.Entity_Security, Nothing) = True Then

@@ -10,13 +10,13 @@ Public Class frmTrash
         Grid_Fill()
 
         ' Check Permission
-        Dim b As Boolean = DataPLAN_SDK.Rules.Security.Common.CheckPermission(DataPLAN_SDK.Rules.Security.Common.Entity_Trash, DataPLAN_SDK.Rules.Security.Common.PermitionType.Manage)
-        btnDeleteAll.Enabled = b
-        btnDelete.Enabled = b
-        btnUndo.Enabled = b
-        EliminaToolStripMenuItem.Enabled = b
-        SvuotaCestinoToolStripMenuItem.Enabled = b
-        RipristinaToolStripMenuItem.Enabled = b
+        Dim canManage As Boolean = DataPLAN_SDK.Rules.Security.Common.CheckPermission(DataPLAN_SDK.Rules.Security.Common.Entity_Trash, DataPLAN_SDK.Rules.Security.Common.PermitionType.Manage)
+        btnDeleteAll.Enabled = canManage
+        btnDelete.Enabled = canManage
+        btnUndo.Enabled = canManage
+        EliminaToolStripMenuItem.Enabled = canManage
+        SvuotaCestinoToolStripMenuItem.Enabled = canManage
+        RipristinaToolStripMenuItem.Enabled = canManage
     End Sub
 
     Private Sub frm_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown

@@ -19,21 +19,21 @@ Public Class frmQuickBar
     Private Sub Fill()
         Try
             Cursor = Cursors.WaitCursor
-            Dim L As DataPLAN_SDK.Data.Setting.Quick_BarDataTable = DataPLAN_SDK.Rules.Setting.Quick_Bar.GetList(Nothing)
-            DGW.DataSource = L
+            Dim quickBar As DataPLAN_SDK.Data.Setting.Quick_BarDataTable = DataPLAN_SDK.Rules.Setting.Quick_Bar.GetList(Nothing)
+            DGW.DataSource = quickBar
 
-            Dim E As DataPLAN_SDK.Data.Security.Security_EntityDataTable = DataPLAN_SDK.Rules.Security.Security_Entity.GetList
+            Dim entities As DataPLAN_SDK.Data.Security.Security_EntityDataTable = DataPLAN_SDK.Rules.Security.Security_Entity.GetList
             ' Walks backwards so deleting a row cannot shift the index of rows still to check;
             ' deleted rows drop out of the default view, so the combo lists only entities not yet
             ' on the bar.
-            For i As Integer = E.Rows.Count - 1 To 0 Step -1
-                If L.Select(L.NameColumn.Caption & "='" & E.Item(i).Item(E.NameColumn) & "'").Length > 0 Then
-                    E.Item(i).Delete()
+            For i As Integer = entities.Rows.Count - 1 To 0 Step -1
+                If quickBar.Select(quickBar.NameColumn.Caption & "='" & entities.Item(i).Item(entities.NameColumn) & "'").Length > 0 Then
+                    entities.Item(i).Delete()
                 End If
             Next
-            cmbEntity.DataSource = E
-            cmbEntity.DisplayMember = E.DescriptionColumn.Caption
-            cmbEntity.ValueMember = E.NameColumn.Caption
+            cmbEntity.DataSource = entities
+            cmbEntity.DisplayMember = entities.DescriptionColumn.Caption
+            cmbEntity.ValueMember = entities.NameColumn.Caption
             ' Disabled when every entity is already on the bar, which also stops Enter from adding
             ' through AcceptButton.
             btnOK.Enabled = cmbEntity.Items.Count > 0

@@ -12,13 +12,13 @@ Public Class frmSecurityUser
         Call Grid_Fill()
 
         'Visibilita bottoni
-        Dim vRet As Boolean = DataPLAN_SDK.Rules.Security.Common.CheckPermission(DataPLAN_SDK.Rules.Security.Common.Entity_Security, DataPLAN_SDK.Rules.Security.Common.PermitionType.Modifica)
+        Dim canModify As Boolean = DataPLAN_SDK.Rules.Security.Common.CheckPermission(DataPLAN_SDK.Rules.Security.Common.Entity_Security, DataPLAN_SDK.Rules.Security.Common.PermitionType.Modifica)
         ' Hiding these also disables F2, F3 and Delete through the Available checks.
-        btnNew.Visible = vRet
-        btnModify.Visible = vRet
-        btnDelete.Visible = vRet
-        btnModifyContext.Visible = vRet
-        btnDeleteContext.Visible = vRet
+        btnNew.Visible = canModify
+        btnModify.Visible = canModify
+        btnDelete.Visible = canModify
+        btnModifyContext.Visible = canModify
+        btnDeleteContext.Visible = canModify
 
 
     End Sub

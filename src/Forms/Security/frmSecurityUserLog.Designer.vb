@@ -1,4 +1,3 @@
-Imports DataPLAN
 Namespace Forms.Security
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmSecurityUserLog

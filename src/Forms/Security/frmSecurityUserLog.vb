@@ -1,4 +1,3 @@
-Imports DataPLAN
 Namespace Forms.Security
 Public Class frmSecurityUserLog
 

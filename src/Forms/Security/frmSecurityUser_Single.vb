@@ -17,11 +17,11 @@ Public Class frmSecurityUser_Single
         m_Id = id
 
         ' Set character casing...
-        Me.txtName.CharacterCasing = CType(DataPLAN_SDK.Rules.Setting.Common.CharacterCasing, System.Windows.Forms.CharacterCasing)
-        Me.txtPassword.CharacterCasing = CType(DataPLAN_SDK.Rules.Setting.Common.CharacterCasing, System.Windows.Forms.CharacterCasing)
-        Me.txtQuestion.CharacterCasing = CType(DataPLAN_SDK.Rules.Setting.Common.CharacterCasing, System.Windows.Forms.CharacterCasing)
-        Me.txtResponse.CharacterCasing = CType(DataPLAN_SDK.Rules.Setting.Common.CharacterCasing, System.Windows.Forms.CharacterCasing)
-        Me.txtUsername.CharacterCasing = CType(DataPLAN_SDK.Rules.Setting.Common.CharacterCasing, System.Windows.Forms.CharacterCasing)
+        Me.txtName.CharacterCasing = DataPLAN_SDK.Rules.Setting.Common.CharacterCasing
+        Me.txtPassword.CharacterCasing = DataPLAN_SDK.Rules.Setting.Common.CharacterCasing
+        Me.txtQuestion.CharacterCasing = DataPLAN_SDK.Rules.Setting.Common.CharacterCasing
+        Me.txtResponse.CharacterCasing = DataPLAN_SDK.Rules.Setting.Common.CharacterCasing
+        Me.txtUsername.CharacterCasing = DataPLAN_SDK.Rules.Setting.Common.CharacterCasing
 
         If m_Id > 0 Then
             Me.Text = "Modifica utente..."

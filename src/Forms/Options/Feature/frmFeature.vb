@@ -15,13 +15,13 @@ Public Class frmFeature
         Call Grid_Fill()
 
         ' Security / Security check
-        Dim NPX As Boolean = DataPLAN_SDK.Rules.Security.Common.CheckPermission(DataPLAN_SDK.Rules.Security.Common.Entity_Options, DataPLAN_SDK.Rules.Security.Common.PermitionType.Write)
+        Dim canWrite As Boolean = DataPLAN_SDK.Rules.Security.Common.CheckPermission(DataPLAN_SDK.Rules.Security.Common.Entity_Options, DataPLAN_SDK.Rules.Security.Common.PermitionType.Write)
         ' Without write permission on options, new, edit and delete stay disabled. Grid_Fill
         ' re-enables only the toolstrip, not these buttons, so the permission holds after a
         ' refresh.
-        Me.btnNew.Enabled = NPX
-        Me.btnModify.Enabled = NPX
-        Me.btnDelete.Enabled = NPX
+        Me.btnNew.Enabled = canWrite
+        Me.btnModify.Enabled = canWrite
+        Me.btnDelete.Enabled = canWrite
     End Sub
     ''' <summary>Form Keydown evento</summary>
     Private Sub frm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) _
@@ -155,10 +155,10 @@ Public Class frmFeature
             End If
 
             ' Conferma eliminazione
-            Dim NPX As Boolean = (MessageBox.Dialog.Show("Sei sicuro?", "Eliminazione...", MessageBoxButtons.YesNo, MessageBox.Dialog.Icon.Question) = Windows.Forms.DialogResult.Yes)
+            Dim confirmed As Boolean = (MessageBox.Dialog.Show("Sei sicuro?", "Eliminazione...", MessageBoxButtons.YesNo, MessageBox.Dialog.Icon.Question) = Windows.Forms.DialogResult.Yes)
 
             ' Eliminare ?
-            If NPX Then
+            If confirmed Then
                 ' Id
                 Dim ID As Long = CType(Me.DGW.SelectedRows(0).Cells(0).Value, Long)
 

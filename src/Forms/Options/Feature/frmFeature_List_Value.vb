@@ -12,15 +12,15 @@ Public Class frmFeature_List_Value
     ''' <summary>
     ''' The argument is the characteristic's id and is kept in m_IdFeature for every load and save.
     ''' </summary>
-    Public Sub New(ByVal idUser As Long)
+    Public Sub New(ByVal idFeature As Long)
         ' Chiamata richiesta da Progettazione Windows Form.
         InitializeComponent()
         ' Aggiungere eventuali inizializzazioni dopo la chiamata a InitializeComponent().
-        m_IdFeature = idUser
+        m_IdFeature = idFeature
         txtValue.CharacterCasing = DataPLAN_SDK.Rules.Setting.Common.CharacterCasing
 
         ' Recupero della descrizione della caratteristica
-        Dim row As DataPLAN_SDK.Data.Setting.FeatureRow = CType(DataPLAN_SDK.Rules.Setting.Feature.GetSingle(m_IdFeature).Rows(0), DataPLAN_SDK.Data.Setting.FeatureRow)
+        Dim row As DataPLAN_SDK.Data.Setting.FeatureRow = DataPLAN_SDK.Rules.Setting.Feature.GetSingle(m_IdFeature)(0)
         ' Rows(0) throws if the characteristic is not found, so the form cannot be built for a
         ' missing id.
         lblDescription.Text = row.Description
