@@ -36,12 +36,10 @@ Public Class frmSecurityUserAction
                 Exit Sub
             End If
 
-            ' Cells are read by position in the designer column order: 0 is Id, 5 the hidden
-            ' EntityName and 7 the hidden SubEntityType. Reordering or inserting columns breaks
-            ' this.
+            ' Cell 0 is the hidden Id column, so it must stay first in the designer column order.
             Dim Id As Long = DGW.SelectedRows(0).Cells(0).Value 'Id
-            Dim EntityName As String = DGW.SelectedRows(0).Cells(5).Value 'EntityName
-            Dim SubEntityType As String = DGW.SelectedRows(0).Cells(7).Value 'SubEntityType
+            Dim EntityName As String = DGW.SelectedRows(0).Cells(DGW_EntityNameColumn.Name).Value
+            Dim SubEntityType As String = DGW.SelectedRows(0).Cells(DGW_SubEntityTypeColumn.Name).Value
 
             Rules.Common.Entity.EntityModify(EntityName, SubEntityType, Id)
 
@@ -70,8 +68,8 @@ Public Class frmSecurityUserAction
             End If
 
             Dim Id As Long = DGW.SelectedRows(0).Cells(0).Value 'Id
-            Dim EntityName As String = DGW.SelectedRows(0).Cells(5).Value 'EntityName
-            Dim SubEntityType As String = DGW.SelectedRows(0).Cells(7).Value 'SubEntityType
+            Dim EntityName As String = DGW.SelectedRows(0).Cells(DGW_EntityNameColumn.Name).Value
+            Dim SubEntityType As String = DGW.SelectedRows(0).Cells(DGW_SubEntityTypeColumn.Name).Value
 
             Me.Cursor = Cursors.WaitCursor
 

@@ -757,7 +757,7 @@ Public Class frmMenuCompact
                         ' The subfolder is named from the current time. Hyphens replace colons,
                         ' which Windows does not allow in folder names, and the year-first order
                         ' sorts folders chronologically.
-                        backupFolder = New IO.DirectoryInfo(IO.Path.Combine(backupFolder.FullName, Format(Now, "yyyy-MM-dd HH-mm-ss")))
+                        backupFolder = New IO.DirectoryInfo(IO.Path.Combine(backupFolder.FullName, Format(Now, DataPLAN_Rules.BackUp.VersionFormat)))
 
                         DataPLAN_Rules.BackUp.Execute(backupFolder)
 

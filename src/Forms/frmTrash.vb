@@ -136,8 +136,8 @@ Public Class frmTrash
                 Dim EntityName As String = CType(dr.Cells(DGW_EntityNameColumn.Name).Value, String)
                 Dim SubEntityType As Integer = CType(dr.Cells(DGW_SubEntityTypeColumn.Name).Value, Integer)
                 DeleteRow(EntityName, SubEntityType, CType(dr.Cells(0).Value, Long))
-                ' Cell 3 is the Origin column, whose text labels each progress step.
-                _dialog.SetNextItem(CType(dr.Cells(3).Value, String))
+                ' The Origin column's text labels each progress step.
+                _dialog.SetNextItem(CType(dr.Cells(DGW_OriginColumn.Name).Value, String))
             Next
 
             Grid_Fill()
