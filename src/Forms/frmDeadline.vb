@@ -9,6 +9,8 @@ Public Class frmDeadline
         Grid_Fill()
     End Sub
     Private Sub frm_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+        ' Escape closes the form from any control because KeyPreview is on; it disposes rather
+        ' than hides.
         If e.KeyCode = Keys.Escape Then Dispose()
     End Sub
 
@@ -36,8 +38,7 @@ Public Class frmDeadline
 
             DGW.Sort(DGW_ReasonColumn, System.ComponentModel.ListSortDirection.Ascending)
 
-            ' Escape closes the form from any control because KeyPreview is on; it disposes rather
-            ' than hides.
+            ' Refreshes the main menu's notice count after every fill.
             CType(Owner, frmMenuCompact).Deadline()
         Catch ex As Exception
             Form.MessageBox.Dialog.Show(ex)
